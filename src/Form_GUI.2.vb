@@ -3,12 +3,12 @@ Imports System.Drawing.Drawing2D
 
 Partial Public Class Form_GUI
     Inherits Form
-    Dim threads As Integer = 0
+    Public threads As Integer = 0
     ''' <summary>
     ''' VB array bounds are upper indices, so (1) gives two slots, 0 and 1. Each 2-D array below is
     ''' likewise sized one more than each bound, such as 4 by 2 here.
     ''' </summary>
-    Dim windows_netpath(1) As String
+    Public windows_netpath(1) As String
     Dim windows_netzhosts(3, 1) As String
     ''' <summary>
     ''' Five rows of two columns.
@@ -22,12 +22,13 @@ Partial Public Class Form_GUI
 
     ' --- List of Jobs ---
     Private WithEvents Queue1 As Queue
+    Public Delegate Sub LDhandler()
     ''' <summary>
     ''' The four progress bar and label sets below give the form room to show at most four running
     ''' jobs at once.
     ''' </summary>
-    Private list_of_waiting_jobs As New List(Of Job)
-    Private list_of_running_jobs As New List(Of Job)
+    Public list_of_waiting_jobs As New List(Of Job)
+    Public list_of_running_jobs As New List(Of Job)
 
     ''' <summary>
     ''' InitializeComponent must run first, because it creates every control declared above and any

@@ -686,6 +686,82 @@ ErrorHandler:
     Private Sub Button_Out7_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out7.Click
         Button_OutXX_Click(7)
     End Sub
+    Private Sub Button_Out8_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out8.Click
+        Button_OutXX_Click(8)
+    End Sub
+    Private Sub Button_Out9_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out9.Click
+        Button_OutXX_Click(9)
+    End Sub
+    Private Sub Button_Out10_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out10.Click
+        Button_OutXX_Click(10)
+    End Sub
+    Private Sub Button_Out11_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out11.Click
+        Button_OutXX_Click(11)
+    End Sub
+    Private Sub Button_Out12_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out12.Click
+        Button_OutXX_Click(12)
+    End Sub
+    Private Sub Button_Out13_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out13.Click
+        Button_OutXX_Click(13)
+    End Sub
+    Private Sub Button_Out14_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out14.Click
+        Button_OutXX_Click(14)
+    End Sub
+    Private Sub Button_Out15_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out15.Click
+        Button_OutXX_Click(15)
+    End Sub
+    Private Sub Button_Out16_Click(sender As System.Object, e As System.EventArgs) Handles Button_Out16.Click
+        Button_OutXX_Click(16)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the out file of running job button_nr (1-based) the way Button_LOG_Click opens the log.
+    ''' </summary>
+    Private Sub Button_OutXX_Click(button_nr As Integer)
+        Dim Job As Job
+        Dim process_id As Integer
+
+        On Error GoTo ErrorHandler
+        Job = list_of_running_jobs(button_nr - 1)
+        process_id = Shell("notepad.exe """ & Job.filepath & Job.outfile() & """", AppWinStyle.NormalFocus)
+        Exit Sub
+ErrorHandler:
+        MsgBox("Out-file not found.", vbInformation)
+    End Sub
+
+    ''' <summary>
+    ''' Slot i shows list_of_running_jobs(i - 1); the free slots are cleared as LDoneHandler does.
+    ''' </summary>
+    Public Sub update_GUI_running_jobs()
+        Dim i As Integer
+        Dim Job As Job
+        Dim balken As ProgressBar
+        Dim knopf_job As Button
+        Dim knopf_out As Button
+
+        For i = 1 To 16
+            balken = Controls(FindControl("ProgressBar_Job" & i, Me))
+            knopf_job = Controls(FindControl("Button_Job" & i, Me))
+            knopf_out = Controls(FindControl("Button_Out" & i, Me))
+            If i <= list_of_running_jobs.Count Then
+                Job = list_of_running_jobs(i - 1)
+                Controls(FindControl("Label_Job" & i, Me)).Text = Job.filepath & Job.filename & "   " & Job.current_stage
+                Controls(FindControl("Label_Res" & i, Me)).Text = laufzeit(Job) & "   " & Format(Job.progression, "0") & " %"
+                balken.Value = CInt(Job.progression)
+                knopf_job.Enabled = True
+                knopf_out.Enabled = True
+            Else
+                Controls(FindControl("Label_Job" & i, Me)).Text = ""
+                Controls(FindControl("Label_Res" & i, Me)).Text = ""
+                balken.Value = 0
+                knopf_job.BackColor = Color.Transparent
+                knopf_job.Enabled = False
+                knopf_out.BackColor = Color.Transparent
+                knopf_out.Enabled = False
+            End If
+        Next
+        Label_used_CPUs.Text = "Used CPUs: " & threads & " of " & Math.Min(number_of_cores, number_of_lics)
+    End Sub
 #End Region
 
 End Class

@@ -14,4 +14,12 @@ Module Funktionen
             End With
         Next
     End Function
+
+    ''' <summary>
+    ''' The time since the job started, as hours:minutes:seconds.
+    ''' </summary>
+    Public Function laufzeit(ByVal job As Job) As String
+        Dim dauer As TimeSpan = Now - job.start_time
+        Return Int(dauer.TotalHours) & ":" & Format(dauer.Minutes, "00") & ":" & Format(dauer.Seconds, "00")
+    End Function
 End Module

@@ -1,0 +1,86 @@
+Public Class QueueTests
+
+    <Fact>
+    Public Sub Start_liest_Konfiguration_und_schreibt_Log_Doku_und_Batch()
+        Dim gui As Form_GUI = Starten("NUMBER_OF_CORES | 6")
+        Assert.Equal(6, gui.number_of_cores)
+        Assert.Equal("pamsolver", gui.solver_stamp_nor)
+        Assert.StartsWith("#####", Log(gui))
+        Assert.Contains("Documentation", File.ReadAllText(gui.programmverz & "Show documentation.cmd"))
+        Assert.Contains("queuestart.txt", File.ReadAllText(gui.gui_batch & "lorritor_queue_from_gui.bat"))
+        Assert.Equal("Queue inactive", gui.Label_Status.Text)
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub Zwei_Jobs_die_zusammen_nicht_passen_laufen_nacheinander()
+        Dim gui As Form_GUI = Starten()
+        Dim verz As String = Modell(gui, "erster")
+        Modell(gui, "zweiter")
+        guijob_auslesen("2", "erster.pre", verz, gui, "", "DMP")
+        guijob_auslesen("2", "zweiter.pre", verz, gui, "", "DMP")
+
+        gui.Button_Queuestart.PerformClick()
+        Warten(Function() gui.list_of_running_jobs.Count = 1)
+        Assert.Equal("zweiter.pre", gui.list_of_waiting_jobs.Single().filename)
+        Assert.Equal(2, gui.threads)
+        Warten(Function() File.Exists(gui.programmverz & "current_jobs.xml") AndAlso File.ReadAllText(gui.programmverz & "current_jobs.xml").Contains("zweiter.pre"))
+        Assert.Contains("erster.pre", File.ReadAllText(gui.programmverz & "current_jobs.xml"))
+
+        Warten(Function() gui.list_of_running_jobs.Count = 1 AndAlso gui.list_of_running_jobs(0).filename = "zweiter.pre")
+        Assert.Contains("Name:      erster.pre", Log(gui))
+        Warten(Function() gui.list_of_running_jobs.Count = 0)
+        Assert.Contains("Name:      zweiter.pre", Log(gui))
+        Assert.Equal(2, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
+        Assert.Equal(0, gui.threads)
+
+        gui.Button_Queuestop.PerformClick()
+        Warten(Function() gui.Label_Status.Text = "Queue inactive")
+        Assert.Contains(">>> Queue stopped", Log(gui))
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub STOP_im_Platz_beendet_die_Simulation_vorzeitig()
+        Dim gui As Form_GUI = Starten()
+        Environment.SetEnvironmentVariable("PAMSOLVER_STEP_SECONDS", "1")
+        guijob_auslesen("1", "lang.pre", Modell(gui, "lang"), gui, "", "DMP")
+
+        gui.Button_Queuestart.PerformClick()
+        Warten(Function() gui.Button_Job1.Enabled)
+        Assert.StartsWith(gui.programmverz & "jobs/lang.pre", gui.Label_Job1.Text)
+        gui.Button_Job1.PerformClick()
+        Warten(Function() gui.list_of_running_jobs.Count = 0, 20)
+        Assert.Contains("Status:    ABNORMAL TERMINATION: stopped by user", Log(gui))
+        Assert.False(gui.Button_Job1.Enabled)
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub write_jobs_und_read_jobs_geben_dieselben_Jobs_zurueck()
+        Dim gui As Form_GUI = Starten()
+        Dim verz As String = Modell(gui, "wartet")
+        Modell(gui, "laeuft")
+        guijob_auslesen("2", "wartet.pre", verz, gui, "-v", "SMP")
+        guijob_auslesen("1", "laeuft.pre", verz, gui, "", "DMP")
+        gui.list_of_running_jobs.Add(gui.list_of_waiting_jobs(1))
+        gui.list_of_waiting_jobs.RemoveAt(1)
+
+        write_jobs(gui, 1)
+        gui.list_of_waiting_jobs.Clear()
+        gui.list_of_running_jobs.Clear()
+        read_jobs(gui)
+
+        Dim wartet As Job = gui.list_of_waiting_jobs.Single()
+        Dim laeuft As Job = gui.list_of_running_jobs.Single()
+        Assert.Equal(1, gui.threads)
+        Assert.Equal({"wartet.pre", verz, "AUTOSTAMP", "-v"}, {wartet.filename, wartet.filepath, wartet.project_type, wartet.optional_arguments})
+        Assert.Equal(2, wartet.nr_stages)
+        Assert.Equal("0,0,""Reset"",1", wartet.stage(2).stagename)
+        Assert.Equal({"SMP", "DP", "2", "3", "True"}, {wartet.stage(2).solvertype, wartet.stage(2).precision, wartet.stage(2).cores.ToString(), wartet.stage(2).nr_states.ToString(), wartet.stage(2).is_implicit.ToString()})
+        Assert.Same(wartet, wartet.stage(1).job)
+        Assert.Equal("laeuft.pre", laeuft.filename)
+        Assert.Equal(2, laeuft.nr_stages)
+        Beenden(gui)
+    End Sub
+End Class
