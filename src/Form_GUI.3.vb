@@ -32,6 +32,8 @@ Partial Public Class Form_GUI
         If openFiledialog_pre.ShowDialog = Windows.Forms.DialogResult.OK Then       ' und wenn auf Open Button geclickt wurde
             'Namen und Pfad speichern
             ListBox_Job.Items.Clear()
+            ' Under Mono the dialog gives "/dir/model.pre": the program and MONO_IOMAP take "\".
+            openFiledialog_pre.FileName = Replace(openFiledialog_pre.FileName, "/", "\")
 
             'liest den Filenamen (ohne den ganzen Pfad) aus
             Filename_att = Microsoft.VisualBasic.Right(openFiledialog_pre.fileName, Len(openFiledialog_pre.fileName) - InStrRev(openFiledialog_pre.fileName, "\"))

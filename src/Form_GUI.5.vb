@@ -338,6 +338,28 @@ ende:
         End If
     End Sub
 
+    ''' <summary>
+    ''' Drops the picked model the way Button_Apply_Click clears the job area after adding.
+    ''' </summary>
+    Private Sub Button_RemPre_Click(sender As System.Object, e As System.EventArgs) Handles Button_RemPre.Click
+        job_in_definition = Nothing
+        ListBox_Job.Items.Clear()
+        lblPrefile.Text = ""
+        lblPrefile.BackColor = Color.Transparent
+    End Sub
+
+    ''' <summary>
+    ''' InputBox gives "" on Cancel, which leaves the optional arguments as they were.
+    ''' </summary>
+    Private Sub Button_opt_args_Click(sender As System.Object, e As System.EventArgs) Handles Button_opt_args.Click
+        If ListBox_Job.Items.Count = 0 Then Exit Sub
+        Dim eingabe As String
+
+        eingabe = InputBox("Optional arguments for '" & job_in_definition.filename & "':", "LORRITOR Queuing-System", job_in_definition.optional_arguments)
+        If eingabe <> "" Then job_in_definition.optional_arguments = eingabe
+        ListBox_Job.Refresh()
+    End Sub
+
     Sub write_cfg(ByVal job As Job)
         Dim in_file_name As String
         Dim fItem As Object

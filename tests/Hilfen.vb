@@ -53,3 +53,38 @@ Module Hilfen
         gui.Dispose()
     End Sub
 End Module
+
+Module Dialoge
+    ''' <summary>
+    ''' Answers the next dialog that opens over the form (message, input or file dialog): a timer on
+    ''' the UI thread finds it, types text into its input field if given, then presses OK/Open, or
+    ''' Cancel. The list collects the captions of the dialogs answered.
+    ''' </summary>
+    Function Beantworten(Optional text As String = Nothing, Optional abbrechen As Boolean = False) As List(Of String)
+        Dim gesehen As New List(Of String)
+        Dim uhr As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If Not TypeOf f Is Form_GUI AndAlso f.Visible Then
+                                         uhr.Stop()
+                                         gesehen.Add(f.Text)
+                                         If text IsNot Nothing Then
+                                             f.Controls.OfType(Of Control).First(Function(c) TypeOf c Is TextBox OrElse (c.GetType() Is GetType(ComboBox) AndAlso c.Text = "")).Text = text
+                                         End If
+                                         CType(If(abbrechen, f.CancelButton, f.AcceptButton), Button).PerformClick()
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        uhr.Start()
+        Return gesehen
+    End Function
+
+    ''' <summary>
+    ''' Picks a model with the + button, through the file dialog.
+    ''' </summary>
+    Sub Waehlen(gui As Form_GUI, datei As String)
+        Beantworten(datei)
+        gui.Button_Pickpre.PerformClick()
+    End Sub
+End Module
