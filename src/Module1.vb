@@ -31,6 +31,9 @@ Module Module1
             modell = pre
         End If
 
+        ' The job's files, Jobstart.cmd among them, are named as folder & file.
+        If Microsoft.VisualBasic.Strings.Right(verz, 1) <> "\" Then verz = verz & "\"
+
         Dim new_job As Job
         new_job = gui.read_input_file(verz, modell)
         new_job.optional_arguments = opt_arg

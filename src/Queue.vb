@@ -38,6 +38,20 @@ Public Class Queue
         Dim job As Job
         Dim status As String
         Dim zeile As String
+        Dim uebergabe() As String
+
+        ' A job handed over by the solver's GUI (lorritor_queue_from_gui.bat): host, processes,
+        ' input, output, work folder, optional arguments, command line, solver parameter.
+        If Dir(gui.gui_batch & "queuestart.txt") <> "" Then
+            uebergabe = File.ReadAllLines(gui.gui_batch & "queuestart.txt")
+            For i = 0 To UBound(uebergabe)
+                uebergabe(i) = Trim(uebergabe(i))
+            Next
+            guijob_auslesen(uebergabe(1), uebergabe(2), uebergabe(4), gui, uebergabe(5), uebergabe(7))
+            Kill(gui.gui_batch & "queuestart.txt")
+            gui.Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> Job '" & uebergabe(2) & "' taken over from the GUI"
+            logdatei_schreiben(">>> Job '" & uebergabe(2) & "' taken over from the GUI", gui)
+        End If
 
         ' Finished: Jobstart.cmd deletes the RUNNING file after the solver returns.
         For i = gui.list_of_running_jobs.Count - 1 To 0 Step -1

@@ -5,8 +5,11 @@ Imports System.Threading
 ''' program folder of its own, with the shipped Configuration.cfg and the test's extra lines.
 ''' </summary>
 Module Hilfen
+    Private letzte As Form_GUI
 
     Function Starten(ParamArray zeilen() As String) As Form_GUI
+        ' A test that failed left its form behind.
+        If letzte IsNot Nothing AndAlso Not letzte.IsDisposed Then Beenden(letzte)
         Dim verz As String = Path.Combine(Path.GetTempPath(), "lqs_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(verz, "jobs"))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Configuration.cfg"), Path.Combine(verz, "Configuration.cfg"))
@@ -17,6 +20,7 @@ Module Hilfen
         Directory.SetCurrentDirectory(verz)
         Dim gui As Form_GUI = PAM_STAMP_Queuing_System.My.MyProject.Forms.Form_GUI
         gui.Show()
+        letzte = gui
         Return gui
     End Function
 
@@ -24,7 +28,7 @@ Module Hilfen
     ''' A .pre model with its .att: two stages of three states each, the second implicit.
     ''' </summary>
     Function Modell(gui As Form_GUI, name As String) As String
-        Dim verz As String = gui.programmverz & "jobs/"
+        Dim verz As String = gui.programmverz & "jobs\"
         File.WriteAllText(verz & name & ".pre", "model" & vbCrLf)
         File.WriteAllLines(verz & name & ".att", {"# att", "FIRST_STAGE_ID = 1", "DEF_STAGE(0,0,""Loading"",0)", "STATES_TOTAL_NUMBER = 3",
                                                  "DEF_STAGE(0,0,""Reset"",1)", "CALCULATION_TYPE = IMPLICIT", "STATES_TOTAL_NUMBER = 3", "END"})

@@ -8,7 +8,7 @@ Public Class JobTests
     Public Sub Waehlen_unter_Mono_liest_die_att_Datei()
         Dim gui As Form_GUI = Starten()
         Dim verz As String = Modell(gui, "modell")
-        Waehlen(gui, verz & "modell.pre")
+        Waehlen(gui, Replace(verz, "\", "/") & "modell.pre")
 
         Dim job As Job = gui.job_in_definition
         Assert.Equal({"modell.pre", Replace(verz, "/", "\"), "AUTOSTAMP"}, {job.filename, job.filepath, job.project_type})
@@ -25,7 +25,7 @@ Public Class JobTests
     <Fact>
     Public Sub read_input_file_pc_opt_inp_und_Platzhalter()
         Dim gui As Form_GUI = Starten()
-        Dim verz As String = gui.programmverz & "jobs/"
+        Dim verz As String = gui.programmverz & "jobs\"
         File.WriteAllLines(verz & "crash.pc", {"# pc", "MSTAGE", "STAGE / 10 1200 40", "NAME PRESTRESS RUN", "STAGE / 20", "NAME CRASH", "PLY   /        1       9"})
         File.WriteAllText(verz & "opti.opt_inp", OPT_INP)
 
@@ -72,7 +72,7 @@ Public Class JobTests
     <Fact>
     Public Sub Stufenparameter_und_ihre_Grenzen()
         Dim gui As Form_GUI = Starten("NUMBER_OF_CORES | 4", "NUMBER_OF_LICENSES | 3")
-        Dim verz As String = gui.programmverz & "jobs/"
+        Dim verz As String = gui.programmverz & "jobs\"
         File.WriteAllText(verz & "opti.opt_inp", OPT_INP)
         Waehlen(gui, verz & "opti.opt_inp")
         Dim opti As Job = gui.job_in_definition

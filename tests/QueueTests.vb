@@ -48,7 +48,7 @@ Public Class QueueTests
 
         gui.Button_Queuestart.PerformClick()
         Warten(Function() gui.Button_Job1.Enabled)
-        Assert.StartsWith(gui.programmverz & "jobs/lang.pre", gui.Label_Job1.Text)
+        Assert.StartsWith(gui.programmverz & "jobs\lang.pre", gui.Label_Job1.Text)
         gui.Button_Job1.PerformClick()
         Warten(Function() gui.list_of_running_jobs.Count = 0, 20)
         Assert.Contains("Status:    ABNORMAL TERMINATION: stopped by user", Log(gui))
@@ -81,6 +81,22 @@ Public Class QueueTests
         Assert.Same(wartet, wartet.stage(1).job)
         Assert.Equal("laeuft.pre", laeuft.filename)
         Assert.Equal(2, laeuft.nr_stages)
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub Job_aus_der_GUI_per_queuestart_txt_laeuft()
+        Dim gui As Form_GUI = Starten()
+        Dim verz As String = Modell(gui, "gui")
+        File.WriteAllLines(gui.gui_batch & "queuestart.txt", {"host", "2", verz & "gui.pre", verz & "gui.out", Left(verz, Len(verz) - 1), " ", "", "SMP"})
+
+        gui.Button_Queuestart.PerformClick()
+        Warten(Function() Log(gui).Contains("Name:      gui.pre"))
+        Assert.False(File.Exists(gui.gui_batch & "queuestart.txt"))
+        Assert.Contains(">>> Job '" & verz & "gui.pre' taken over from the GUI", Log(gui))
+        Assert.Contains("Status:    NORMAL TERMINATION", Log(gui))
+        Assert.Contains("cd /D """ & verz & """", File.ReadAllText(gui.programmverz & "jobs/Jobstart.cmd"))
+        Assert.Equal({"stagename 0,0,""Loading"",0: -nt 2 -np 1 -sp", "stagename 0,0,""Reset"",1: -nt 2 -np 1 -dp"}, File.ReadAllLines(gui.programmverz & "jobs/gui.cfg"))
         Beenden(gui)
     End Sub
 End Class
