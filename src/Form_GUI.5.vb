@@ -360,6 +360,50 @@ ende:
         ListBox_Job.Refresh()
     End Sub
 
+    ''' <summary>
+    ''' Writes the waiting jobs, in list order, into one script in windows_exportdir that runs them one
+    ''' after the other: a .cmd for Windows, or a shell script for Linux with the Linux solver aliases
+    ''' and the folders moved from folder_quiv_win to folder_quiv_linux.
+    ''' </summary>
+    Private Sub Button_Skript_Click(sender As System.Object, e As System.EventArgs) Handles Button_Skript.Click
+        If list_of_waiting_jobs.Count = 0 Then Exit Sub
+        Dim skript As String
+        Dim ordner As String
+        Dim Job As Job
+        Dim Datei As IO.StreamWriter
+
+        skript = windows_exportdir
+        If Microsoft.VisualBasic.Strings.Right(skript, 1) <> "\" Then skript = skript & "\"
+
+        If RadioButton_Linux.Checked Then
+            skript = skript & "LORRITOR_Queuing-System_jobs.sh"
+            Datei = New IO.StreamWriter(skript)
+            Datei.NewLine = vbLf
+            Datei.WriteLine("#!/bin/sh")
+        Else
+            skript = skript & "LORRITOR_Queuing-System_jobs.cmd"
+            Datei = New IO.StreamWriter(skript)
+            Datei.NewLine = vbCrLf
+            Datei.WriteLine("@echo off")
+        End If
+
+        For Each Job In list_of_waiting_jobs
+            If RadioButton_Linux.Checked Then
+                ordner = Job.filepath
+                If Microsoft.VisualBasic.Strings.Left(ordner, Len(folder_quiv_win)) = folder_quiv_win Then ordner = folder_quiv_linux & Mid(ordner, Len(folder_quiv_win) + 1)
+                Datei.WriteLine("cd """ & Replace(ordner, "\", "/") & """")
+                Datei.WriteLine(solver_aufruf(Job, solver_linux_crash_nor, solver_linux_stamp_nor, solver_linux_form_nor, solver_linux_stamp_opt) & " > """ & Job.outfile() & """")
+            Else
+                Datei.WriteLine("cd /D """ & Job.filepath & """")
+                Datei.WriteLine("call " & solver_aufruf(Job, """" & solver_crash_nor & """", """" & solver_stamp_nor & """", """" & solver_form_nor & """", """" & solver_stamp_opt & """") & " > """ & Job.outfile() & """")
+            End If
+        Next
+        Datei.Close()
+
+        Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> Script '" & skript & "' created"
+        logdatei_schreiben(">>> Script '" & skript & "' created", Me)
+    End Sub
+
     Sub write_cfg(ByVal job As Job)
         Dim in_file_name As String
         Dim fItem As Object

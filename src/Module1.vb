@@ -209,36 +209,11 @@ Module Module1
             file.Writeline("copy """ & UeberfSNetwork & "\*.*""")
         End If
 
-        ' A project type that matches none of these branches yields a script with no solver call.
-        If job.project_type = "CRASH" Then
-            If job.nr_stages = 1 Then
-                ' A single-stage crash job gets its solver parameters directly from stage 1;
-                ' multi-stage jobs use the cfg file instead.
-                file.Writeline("call %SOLVERCRASH% " & job.optional_arguments & " " & job.stage(1).get_solver_param() & " " & """" & job.filename & """" & " > " & """" + job.outfile())
-
-            Else
-                file.Writeline("call %SOLVERCRASH% " & job.optional_arguments & " -cfg " & """" & job.cfgfile() & """" & " " & """" & job.filename & """" & " > " & """" + job.outfile())
-
-
-            End If
+        ' A project type that matches none of solver_aufruf's branches yields a script with no
+        ' solver call.
+        If solver_aufruf(job, "%SOLVERCRASH%", "%SOLVERSTAMP%", "%SOLVERFORM%", "%SOLVEROPT%") <> "" Then
+            file.Writeline("call " & solver_aufruf(job, "%SOLVERCRASH%", "%SOLVERSTAMP%", "%SOLVERFORM%", "%SOLVEROPT%") & " > " & """" + job.outfile())
         End If
-
-        If ((job.project_type = "AUTOSTAMP") Or (job.project_type = "STAMP")) Then
-
-            file.Writeline("call %SOLVERSTAMP% " & job.optional_arguments & " -cfg " & """" + job.cfgfile() + """" & " " & """" & job.filename & """" & " > " & """" & job.outfile())
-
-        End If
-
-        If ((job.project_type = "PAMFORM") Or (job.project_type = "FORM")) Then
-            file.Writeline("call %SOLVERFORM% " & job.optional_arguments & " -cfg " & """" & job.cfgfile() & """" & " " & """" & job.filename & """" & " > " & """" + job.outfile())
-
-        End If
-
-        If job.project_type = "OPT" Then
-            file.Writeline("call %SOLVEROPT% " & job.optional_arguments & " " & """" & job.filename & """" & " > " & """" + job.outfile())
-
-        End If
-
 
         file.Writeline(":: =========================================================================================================================")
         file.Writeline("")
@@ -258,6 +233,37 @@ Module Module1
         file.Close()
 
     End Sub
+
+    ' ----------------------------------------------------------------------------------------------------
+    Public Function solver_aufruf(ByVal job As Job, ByVal crash As String, ByVal stamp As String, ByVal form As String, ByVal opt As String) As String
+        ' ----------------------------------------------------------------------------------------------------
+        ' The solver call of a job without its output: the solver by project type, the optional
+        ' arguments, the stage parameters or the cfg file, the input file. "" for another type.
+
+        If job.project_type = "CRASH" Then
+            If job.nr_stages = 1 Then
+                ' A single-stage crash job gets its solver parameters directly from stage 1;
+                ' multi-stage jobs use the cfg file instead.
+                Return crash & " " & job.optional_arguments & " " & job.stage(1).get_solver_param() & " " & """" & job.filename & """"
+            Else
+                Return crash & " " & job.optional_arguments & " -cfg " & """" & job.cfgfile() & """" & " " & """" & job.filename & """"
+            End If
+        End If
+
+        If ((job.project_type = "AUTOSTAMP") Or (job.project_type = "STAMP")) Then
+            Return stamp & " " & job.optional_arguments & " -cfg " & """" + job.cfgfile() + """" & " " & """" & job.filename & """"
+        End If
+
+        If ((job.project_type = "PAMFORM") Or (job.project_type = "FORM")) Then
+            Return form & " " & job.optional_arguments & " -cfg " & """" & job.cfgfile() & """" & " " & """" & job.filename & """"
+        End If
+
+        If job.project_type = "OPT" Then
+            Return opt & " " & job.optional_arguments & " " & """" & job.filename & """"
+        End If
+
+        Return ""
+    End Function
 
     ' ----------------------------------------------------------------------------------------------------
     Public Sub logdatei_schreiben(ByVal nachricht As String, ByVal gui As Form_GUI)

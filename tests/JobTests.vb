@@ -157,4 +157,25 @@ Public Class JobTests
         Assert.Equal(3, gui.ListBox_Joblist.Items.Count)
         Beenden(gui)
     End Sub
+
+    <Fact>
+    Public Sub Skript_fuer_Windows_und_Linux_in_Listenreihenfolge()
+        Dim gui As Form_GUI = Starten("LINUX_FOLDER_EQUIVALENCES | " & Path.GetTempPath() & " | /cluster/")
+        Dim verz As String = Modell(gui, "stufen")
+        File.WriteAllLines(verz & "crash.pc", {"# pc", "ANALYSIS EXPLICIT", "TITLE / Crash run"})
+        guijob_auslesen("1", "stufen.pre", verz, gui, "", "DMP")
+        guijob_auslesen("1", "crash.pc", verz, gui, "-v", "DMP")
+        Dim linux As String = "cd """ & Replace(Replace(verz, Path.GetTempPath(), "/cluster/"), "\", "/") & """"
+
+        gui.Button_Skript.PerformClick()
+        Assert.Equal({"@echo off", "cd /D """ & verz & """", "call ""pamsolver""  -cfg ""stufen.cfg"" ""stufen.pre"" > ""stufen.out""",
+                      "cd /D """ & verz & """", "call ""pamsolver"" -v -nt 1 -np 1 -sp ""crash.pc"" > ""crash.out"""}, File.ReadAllLines("LORRITOR_Queuing-System_jobs.cmd"))
+        Assert.True(gui.RadioButton_Linux.Enabled)
+        gui.RadioButton_Linux.Checked = True
+        gui.Button_Skript.PerformClick()
+        Assert.Equal("#!/bin/sh" & vbLf & linux & vbLf & "pamsolver  -cfg ""stufen.cfg"" ""stufen.pre"" > ""stufen.out""" & vbLf &
+                     linux & vbLf & "pamsolver -v -nt 1 -np 1 -sp ""crash.pc"" > ""crash.out""" & vbLf, File.ReadAllText("LORRITOR_Queuing-System_jobs.sh"))
+        Assert.Contains(">>> Script '.\LORRITOR_Queuing-System_jobs.sh' created", Log(gui))
+        Beenden(gui)
+    End Sub
 End Class
