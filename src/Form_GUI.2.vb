@@ -14,7 +14,7 @@ Partial Public Class Form_GUI
     ''' Five rows of two columns.
     ''' </summary>
     Dim states(4, 1) As String
-    Dim mail(2, 1) As String
+    Public mail(2, 1) As String
     ''' <summary>
     ''' Thirteen rows of two columns.
     ''' </summary>

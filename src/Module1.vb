@@ -315,6 +315,28 @@ Module Module1
         End Try
     End Sub
 
+    ' ----------------------------------------------------------------------------------------------------
+    Public Sub mail_senden(ByVal nachricht_1 As String, ByVal zeit As String, ByVal nachricht_2 As String, ByVal gui As Form_GUI)
+        '----------------------------------------------------------------------------------------------------
+        Dim j As Integer
+        Dim nachricht As Mail.MailMessage
+
+        ' One mail for each configured address, with the lines that logdatei_schreiben_2 logs.
+        For j = 1 To UBound(gui.mail, 2)
+            Try
+                nachricht = New Mail.MailMessage(New Mail.MailAddress(gui.mail(2, j), "LORRITOR Queuing-System"), New Mail.MailAddress(gui.mail(2, j), gui.mail(1, j)))
+                nachricht.Subject = "Finished Simulation: " & nachricht_1
+                nachricht.Body = "Name:      " & nachricht_1 & vbCrLf & "Duration:  " & zeit & vbCrLf & "Status:    " & nachricht_2
+                Call New Mail.SmtpClient(gui.smtp).Send(nachricht)
+                nachricht.Dispose()
+            Catch e As Exception
+                ' As with the log, a failure only shows a status bar warning and the queue goes on.
+                gui.StatusBar.Text = "Warning: Error sending mail"
+                logdatei_schreiben(">>> Mail to '" & gui.mail(2, j) & "' could not be sent", gui)
+            End Try
+        Next
+    End Sub
+
     Public Sub write_jobs(ByVal gui As Form_GUI, ByVal threads As Integer)
         Try
             Dim i As Integer

@@ -37,6 +37,7 @@ Public Class Queue
         Dim i As Integer
         Dim job As Job
         Dim status As String
+        Dim dauer As String
         Dim zeile As String
         Dim uebergabe() As String
 
@@ -61,7 +62,9 @@ Public Class Queue
                 For Each zeile In ausgabe_lesen(job)
                     If Trim(zeile) <> "" Then status = Trim(zeile)
                 Next
-                logdatei_schreiben_2(job.filename, laufzeit(job), status, gui)
+                dauer = laufzeit(job)
+                logdatei_schreiben_2(job.filename, dauer, status, gui)
+                If gui.MenuItem_Mail.Checked Then mail_senden(job.filename, dauer, status, gui)
                 gui.Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> Simulation '" & job.filename & "' finished"
                 logdatei_schreiben(">>> Simulation '" & job.filename & "' finished", gui)
                 gui.list_of_running_jobs.RemoveAt(i)
