@@ -74,6 +74,15 @@ Public Class MailTests
             guijob_auslesen("1", "still.pre", verz, gui, "", "DMP")
             Warten(Function() Log(gui).Contains("Simulation 'still.pre' finished"))
             Assert.Equal(2, post.Count)
+
+            ' Without a server the mail fails with a warning and the queue goes on.
+            horcher.Stop()
+            gui.MenuItem_Mail.PerformClick()
+            guijob_auslesen("1", "mail.pre", verz, gui, "", "DMP")
+            Warten(Function() Split(Log(gui), "Simulation 'mail.pre' finished").Length = 3)
+            Assert.Equal("Warning: Error sending mail", gui.StatusBar.Text)
+            Assert.Contains(">>> Mail to 'second@localhost' could not be sent", Log(gui))
+            Assert.True(gui.qstatus)
             Beenden(gui)
         Finally
             horcher.Stop()
