@@ -68,6 +68,7 @@ Module Module1
         Dim fso As Object                        'Dateisystemobjekt von Windows
         Dim file As Object
         Dim netzwerk_verzeichnis_gefunden As Boolean
+        Dim aufruf As String
 
 
         UeberfS = job.filepath
@@ -211,8 +212,9 @@ Module Module1
 
         ' A project type that matches none of solver_aufruf's branches yields a script with no
         ' solver call.
-        If solver_aufruf(job, "%SOLVERCRASH%", "%SOLVERSTAMP%", "%SOLVERFORM%", "%SOLVEROPT%") <> "" Then
-            file.Writeline("call " & solver_aufruf(job, "%SOLVERCRASH%", "%SOLVERSTAMP%", "%SOLVERFORM%", "%SOLVEROPT%") & " > " & """" + job.outfile())
+        aufruf = solver_aufruf(job, "%SOLVERCRASH%", "%SOLVERSTAMP%", "%SOLVERFORM%", "%SOLVEROPT%")
+        If aufruf <> "" Then
+            file.Writeline("call " & aufruf & " > " & """" + job.outfile())
         End If
 
         file.Writeline(":: =========================================================================================================================")
