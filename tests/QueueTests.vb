@@ -17,25 +17,28 @@ Public Class QueueTests
         Dim gui As Form_GUI = Starten()
         Dim verz As String = Modell(gui, "erster")
         Modell(gui, "zweiter")
+        Modell(gui, "dritter")
         guijob_auslesen("2", "erster.pre", verz, gui, "", "DMP")
         guijob_auslesen("2", "zweiter.pre", verz, gui, "", "DMP")
+        guijob_auslesen("2", "dritter.pre", verz, gui, "", "DMP")
 
         gui.Button_Queuestart.PerformClick()
         Warten(Function() gui.list_of_running_jobs.Count = 1)
-        Assert.Equal("zweiter.pre", gui.list_of_waiting_jobs.Single().filename)
+        Assert.Equal(2, gui.list_of_waiting_jobs.Count)
         Assert.Equal(2, gui.threads)
         Warten(Function() File.Exists(gui.programmverz & "current_jobs.xml") AndAlso File.ReadAllText(gui.programmverz & "current_jobs.xml").Contains("zweiter.pre"))
         Assert.Contains("erster.pre", File.ReadAllText(gui.programmverz & "current_jobs.xml"))
 
         Warten(Function() gui.list_of_running_jobs.Count = 1 AndAlso gui.list_of_running_jobs(0).filename = "zweiter.pre")
         Assert.Contains("Name:      erster.pre", Log(gui))
-        Warten(Function() gui.list_of_running_jobs.Count = 0)
+
+        ' After Stop Queue the running job ends, the third no longer starts and the loop ends.
+        gui.Button_Queuestop.PerformClick()
+        Warten(Function() gui.Label_Status.Text = "Queue inactive")
         Assert.Contains("Name:      zweiter.pre", Log(gui))
         Assert.Equal(2, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
         Assert.Equal(0, gui.threads)
-
-        gui.Button_Queuestop.PerformClick()
-        Warten(Function() gui.Label_Status.Text = "Queue inactive")
+        Assert.Equal("dritter.pre", gui.list_of_waiting_jobs.Single().filename)
         Assert.Contains(">>> Queue stopped", Log(gui))
         Beenden(gui)
     End Sub
