@@ -638,7 +638,7 @@ ErrorHandler:
 
     Private Sub MenuItem_Doku_Click(sender As System.Object, e As System.EventArgs) Handles MenuItem_Doku.Click
         ' The command script runs hidden so no console window appears.
-        Dim process_id As Integer = Shell("""" & programmverz & "\Show documentation.cmd""", AppWinStyle.Hide)
+        Dim process_id As Integer = Shell("cmd.exe /c """ & programmverz & "\Show documentation.cmd""", AppWinStyle.Hide)
     End Sub
 #End Region
 

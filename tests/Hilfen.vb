@@ -49,6 +49,26 @@ Module Hilfen
     End Function
 
     ''' <summary>
+    ''' Runs the action with a recorder first on PATH in place of the program, and gives back the
+    ''' arguments that the program was handed.
+    ''' </summary>
+    Function Aufzeichnen(programm As String, aktion As Action) As String
+        Dim verz As String = Path.Combine(Path.GetTempPath(), "lqs_" & Guid.NewGuid().ToString("N"))
+        Dim pfad As String = Environment.GetEnvironmentVariable("PATH")
+        Directory.CreateDirectory(verz)
+        File.WriteAllText(Path.Combine(verz, programm), "#!/bin/sh" & vbLf & "printf '%s' ""$*"" > """ & verz & "/x"" && mv """ & verz & "/x"" """ & verz & "/aufgezeichnet""" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x """ & Path.Combine(verz, programm) & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", verz & ":" & pfad)
+        Try
+            aktion()
+            Warten(Function() File.Exists(verz & "/aufgezeichnet"), 10)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", pfad)
+        End Try
+        Return File.ReadAllText(verz & "/aufgezeichnet")
+    End Function
+
+    ''' <summary>
     ''' Stops the queue, waits for its loop to end and drops the form.
     ''' </summary>
     Sub Beenden(gui As Form_GUI)

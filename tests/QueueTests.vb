@@ -60,6 +60,34 @@ Public Class QueueTests
     End Sub
 
     <Fact>
+    Public Sub OUT_gibt_die_out_Datei_des_laufenden_Jobs_an_notepad()
+        Dim gui As Form_GUI = Starten()
+        Environment.SetEnvironmentVariable("PAMSOLVER_STEP_SECONDS", "1")
+        guijob_auslesen("1", "lang.pre", Modell(gui, "lang"), gui, "", "DMP")
+
+        gui.Button_Queuestart.PerformClick()
+        Warten(Function() gui.Button_Out1.Enabled)
+        Assert.Equal(gui.programmverz & "jobs\lang.out", Aufzeichnen("notepad.exe", Sub() gui.Button_Out1.PerformClick()))
+        gui.Button_Job1.PerformClick()
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub LOG_gibt_die_Logdatei_an_notepad()
+        Dim gui As Form_GUI = Starten()
+        Assert.Equal(gui.programmverz & "\LORRITOR Queuing-System.log", Aufzeichnen("notepad.exe", Sub() gui.Button_LOG.PerformClick()))
+        Beenden(gui)
+    End Sub
+
+    <Fact>
+    Public Sub Documentation_gibt_das_Skript_an_cmd_und_das_Programm_laeuft_weiter()
+        Dim gui As Form_GUI = Starten()
+        Assert.Equal("/c " & gui.programmverz & "\Show documentation.cmd", Aufzeichnen("cmd.exe", Sub() gui.MenuItem_Doku.PerformClick()))
+        Assert.True(gui.Visible)
+        Beenden(gui)
+    End Sub
+
+    <Fact>
     Public Sub write_jobs_und_read_jobs_geben_dieselben_Jobs_zurueck()
         Dim gui As Form_GUI = Starten()
         Dim verz As String = Modell(gui, "wartet")
