@@ -56,6 +56,12 @@ Public Class QueueTests
         Warten(Function() gui.list_of_running_jobs.Count = 0, 20)
         Assert.Contains("Status:    ABNORMAL TERMINATION: stopped by user", Log(gui))
         Assert.False(gui.Button_Job1.Enabled)
+
+        ' The request is taken away once acted on: the next job from the same folder runs to its end.
+        Environment.SetEnvironmentVariable("PAMSOLVER_STEP_SECONDS", "0.1")
+        guijob_auslesen("1", "alpha.pre", Modell(gui, "alpha"), gui, "", "DMP")
+        Warten(Function() Log(gui).Contains("Name:      alpha.pre"))
+        Assert.Contains("Status:    NORMAL TERMINATION", Log(gui))
         Beenden(gui)
     End Sub
 
