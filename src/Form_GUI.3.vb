@@ -31,7 +31,6 @@ Partial Public Class Form_GUI
         'Open File ... input file decks 
         If openFiledialog_pre.ShowDialog = Windows.Forms.DialogResult.OK Then       ' und wenn auf Open Button geclickt wurde
             'Namen und Pfad speichern
-            ListBox_Job.Items.Clear()
             ' Under Mono the dialog gives "/dir/model.pre": the program and MONO_IOMAP take "\".
             openFiledialog_pre.FileName = Replace(openFiledialog_pre.FileName, "/", "\")
 
@@ -94,8 +93,7 @@ Partial Public Class Form_GUI
                     If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_att & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
 
                     Else
-                        ' Only No leaves. The list was already cleared, and job_in_definition
-                        ' keeps its previous job.
+                        ' Only No leaves. The list and job_in_definition keep the previous job.
                         Exit Sub
                     End If
                 End If
@@ -126,13 +124,13 @@ Partial Public Class Form_GUI
         End If
 
         ' This is reached only after OK and after every overwrite question got Yes.
-        ' optional_arguments is set to default_opt_arg right after this call, which replaces
-        ' anything read_input_file appended, such as " -lic DIST ".
+        ' The default optional arguments from the Configuration file come before anything
+        ' read_input_file appended, such as " -lic DIST ".
+        ListBox_Job.Items.Clear()
         job_in_definition = read_input_file(Path_pre & "\", Filename_att)
-        ' The default optional arguments are assigned from the Configuration file
-        job_in_definition.optional_arguments = default_opt_arg
+        job_in_definition.optional_arguments = default_opt_arg & job_in_definition.optional_arguments
         'pruefen ob eine Eingabedatei gefunden wurde
-        If job_in_definition.nr_stages = 1 And job_in_definition.stage(1).stagename = "unknown stage" Then
+        If job_in_definition.nr_stages = 1 AndAlso job_in_definition.stage(1).stagename = "unknown stage" Then
             ' One stage named "unknown stage" is the placeholder that read_input_file returns for
             ' a missing file.
             lblPrefile.Text = "No *.att file found."
@@ -157,8 +155,8 @@ Partial Public Class Form_GUI
 
         'Jobdetails anzeigen   
         With ListBox_Job
-            ' Index 0 must exist, so at least one stage has to be listed.
-            .SetSelected(0, True)
+            ' A file without stages lists none, and then nothing is selected.
+            If .Items.Count > 0 Then .SetSelected(0, True)
         End With
 
         'diese "Auswahl von unten per Default"  bei den  Radiobuttons festlegen
@@ -234,8 +232,8 @@ Partial Public Class Form_GUI
             ' before it checks anything.
             input_file = Trim(fso.readline())
 
-            ' The branches below read an extra line (DEF_SOLVER, STAGE, host/task). That extra
-            ' line is not checked against the other patterns in the same pass.
+            ' The branches below may read an extra line (DEF_SOLVER without "=", STAGE, host/task).
+            ' That extra line is not checked against the other patterns in the same pass.
             Do While (Not fso.AtEndOfStream)
 
                 input_file = Trim(fso.readline())
@@ -243,8 +241,8 @@ Partial Public Class Form_GUI
                 If InStr(datei, ".pre") > 0 Then
 
                     If InStr(input_file, "DEF_SOLVER") > 0 Then
-                        'project_type
-                        input_file = Trim(fso.readline())
+                        'project_type: "DEF_SOLVER = AUTO" holds it, a DEF_SOLVER line without "=" is followed by it
+                        If InStr(input_file, "=") = 0 Then input_file = Trim(fso.readline())
                         returnjob.project_type = Trim(Mid(input_file, InStr(input_file, "=") + 1, Len(input_file) - InStr(input_file, "=")))
                     End If
 
@@ -256,7 +254,7 @@ Partial Public Class Form_GUI
                         returnjob.nr_first_stage = first_stage_id
                     End If
 
-                    If InStr(input_file, "DEF_STAGE(") > 0 Then                                 'STAGENAMEN
+                    If InStr(input_file, "DEF_STAGE(") > 0 Or InStr(input_file, "DEF_STAGE_CONT(") > 0 Then    'STAGENAMEN
 
                         this_stage = New Stage
                         ' This takes everything between the "(" and the last character.
@@ -264,10 +262,9 @@ Partial Public Class Form_GUI
                         this_stage.stagename = Mid(input_file, InStr(input_file, "(") + 1, Len(input_file) - InStr(input_file, "(") - 1)
                         this_stage.cores = default_nt                                           'DEFAULT NUMBER OF CORES
                         returnjob.add_stage(this_stage)
-                        ' Zero marks "no stage yet". With FIRST_STAGE_ID = 1 the stages get 1, 2,
-                        ' 3 and so on, so FIRST_STAGE_ID must come before the first DEF_STAGE
-                        ' line.
-                        If this_stage_id = 0 Then                                               'erster durchlauf next stage ist die nr_first_stage
+                        ' With FIRST_STAGE_ID = 1 the stages get 1, 2, 3 and so on (without it 0, 1,
+                        ' 2), so FIRST_STAGE_ID must come before the first DEF_STAGE line.
+                        If returnjob.nr_stages = 1 Then                                         'erster durchlauf next stage ist die nr_first_stage
                             this_stage_id = first_stage_id
                         Else
                             this_stage_id = this_stage_id + 1
@@ -323,9 +320,8 @@ Partial Public Class Form_GUI
                         pc_stage = True
                     End If
 
-                    ' A line containing "MSTAGE / " also matches here, in the same pass that sets
-                    ' pc_stage.
-                    If InStr(input_file, "STAGE / ") > 0 And pc_stage Then
+                    ' Only a line that opens with "STAGE / " matches here, not "MSTAGE / ".
+                    If InStr(input_file, "STAGE / ") = 1 And pc_stage Then
                         this_stage = New Stage
                         returnjob.add_stage(this_stage)
                         ' The text after "STAGE / " is split on blanks, and the first token is
@@ -363,7 +359,7 @@ Partial Public Class Form_GUI
                     'PLY   / INTERNAL_PRE_LOADING, 0, 4,,, 9,  IGNORE, 0, 0, 0, 0
                     If InStr(input_file, "PLY   / ") > 0 Then
                         'hier müssen die fixen Positionen in der Zeile übereinstimmen. Pos 17, und 8 Zeichen lang. oder blanks
-                        If CInt(Mid(input_file, 17, 8)) = 9 Then  ' the interactive license type must be 9 corrsonding to PLY_SPM_MPP_DP....           
+                        If Val(Mid(input_file, 17, 8)) = 9 Then  ' the interactive license type must be 9 corrsonding to PLY_SPM_MPP_DP....           
                             ' This is appended once for each matching PLY line.
                             returnjob.optional_arguments = returnjob.optional_arguments & " -lic DIST "
                         End If
@@ -443,20 +439,20 @@ Partial Public Class Form_GUI
         Dim graphics As System.Drawing.Graphics = e.Graphics
 
         If currentStage.is_first Then
-            ' The third RectangleF argument is a width, not a right edge. The columns start at 0,
-            ' 392, 692, 732, 772, 810 and 910. Only the first stage of a job shows the path, which
-            ' already ends in "\".
+            ' The third RectangleF argument is a width, so each text stays in its column. The
+            ' columns start at 0, 392, 692, 732, 772, 810 and 910. Only the first stage of a job
+            ' shows the path, which already ends in "\".
             graphics.DrawString(currentStage.job.filepath & currentStage.job.filename, font, brush, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.X + 392, e.Bounds.Height))   'set a width for every single string	
         Else
             graphics.DrawString("", font, brush, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.X + 392, e.Bounds.Height))   'set a width for every single string
         End If
 
-        graphics.DrawString(currentStage.stagename, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 392, e.Bounds.Y, e.Bounds.X + 692, e.Bounds.Height))
-        graphics.DrawString(currentStage.solvertype, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 692, e.Bounds.Y, e.Bounds.X + 732, e.Bounds.Height))
-        graphics.DrawString(currentStage.precision, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 732, e.Bounds.Y, e.Bounds.X + 772, e.Bounds.Height))
-        graphics.DrawString(currentStage.cores, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 772, e.Bounds.Y, e.Bounds.X + 812, e.Bounds.Height))
-        graphics.DrawString(currentStage.job.project_type, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 810, e.Bounds.Y, e.Bounds.X + 902, e.Bounds.Height))
-        graphics.DrawString(currentStage.job.optional_arguments, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 910, e.Bounds.Y, e.Bounds.X + 1050, e.Bounds.Height))
+        graphics.DrawString(currentStage.stagename, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 392, e.Bounds.Y, 300, e.Bounds.Height))
+        graphics.DrawString(currentStage.solvertype, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 692, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.precision, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 732, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.cores, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 772, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.job.project_type, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 810, e.Bounds.Y, 92, e.Bounds.Height))
+        graphics.DrawString(currentStage.job.optional_arguments, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 910, e.Bounds.Y, 140, e.Bounds.Height))
         ' The time is drawn 30 pixels left of the right edge, without a clipping rectangle.
         graphics.DrawString(currentStage.time, font, brush, e.Bounds.X + e.Bounds.Width - 30, e.Bounds.Y)
 
@@ -485,12 +481,12 @@ Partial Public Class Form_GUI
             graphics.DrawString("", font, brush, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.X + 392, e.Bounds.Height))   'set a width for every single string
         End If
 
-        graphics.DrawString(currentStage.stagename, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 392, e.Bounds.Y, e.Bounds.X + 692, e.Bounds.Height))
-        graphics.DrawString(currentStage.solvertype, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 692, e.Bounds.Y, e.Bounds.X + 732, e.Bounds.Height))
-        graphics.DrawString(currentStage.precision, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 732, e.Bounds.Y, e.Bounds.X + 772, e.Bounds.Height))
-        graphics.DrawString(currentStage.cores, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 772, e.Bounds.Y, e.Bounds.X + 812, e.Bounds.Height))
-        graphics.DrawString(currentStage.job.project_type, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 810, e.Bounds.Y, e.Bounds.X + 902, e.Bounds.Height))
-        graphics.DrawString(currentStage.job.optional_arguments, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 910, e.Bounds.Y, e.Bounds.X + 1050, e.Bounds.Height))
+        graphics.DrawString(currentStage.stagename, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 392, e.Bounds.Y, 300, e.Bounds.Height))
+        graphics.DrawString(currentStage.solvertype, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 692, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.precision, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 732, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.cores, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 772, e.Bounds.Y, 40, e.Bounds.Height))
+        graphics.DrawString(currentStage.job.project_type, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 810, e.Bounds.Y, 92, e.Bounds.Height))
+        graphics.DrawString(currentStage.job.optional_arguments, font, brush, New System.Drawing.RectangleF(e.Bounds.X + 910, e.Bounds.Y, 140, e.Bounds.Height))
         graphics.DrawString(currentStage.time, font, brush, e.Bounds.X + e.Bounds.Width - 30, e.Bounds.Y)
 
 

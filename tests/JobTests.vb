@@ -19,6 +19,21 @@ Public Class JobTests
         Assert.Equal({False, True}, {job.stage(1).is_implicit, job.stage(2).is_implicit})
         Assert.Equal({"SP", "DP"}, {job.stage(1).precision, job.stage(2).precision})
         Assert.Equal(3, job.stage(2).nr_states)
+
+        ' Batch form: the solver on the DEF_SOLVER line, further stages as DEF_STAGE_CONT.
+        File.WriteAllText(verz & "batch.pre", "model")
+        File.WriteAllLines(verz & "batch.att", {"# att", "DEF_SOLVER = FORM", "FIRST_STAGE_ID = 5", "DEF_STAGE(0, 0, ""Loading"", 0)", "STATES_:_TOTAL_NUMBER = 4",
+                                                "DEF_STAGE_CONT(0, 0, "" "", 1) = ""Reset""", "CALCULATION_TYPE = IMPLICIT", "STATES_:_TOTAL_NUMBER = 6"})
+        Waehlen(gui, verz & "batch.pre")
+        job = gui.job_in_definition
+        Assert.Equal({"FORM", "5", "2"}, {job.project_type, job.nr_first_stage.ToString(), job.nr_stages.ToString()})
+        Assert.Equal({5, 6}, {job.stage(1).stage_id, job.stage(2).stage_id})
+        Assert.Equal({4, 6}, {job.stage(1).nr_states, job.stage(2).nr_states})
+        Assert.Equal({False, True}, {job.stage(1).is_implicit, job.stage(2).is_implicit})
+        ' Without FIRST_STAGE_ID the stages count from 0.
+        File.WriteAllLines(verz & "ohne_id.att", {"# att", "DEF_STAGE(0,0,""A"",0)", "DEF_STAGE(0,0,""B"",1)"})
+        Dim ohne_id As Job = gui.read_input_file(verz, "ohne_id.pre")
+        Assert.Equal({0, 1}, {ohne_id.stage(1).stage_id, ohne_id.stage(2).stage_id})
         Beenden(gui)
     End Sub
 
@@ -26,10 +41,11 @@ Public Class JobTests
     Public Sub read_input_file_pc_opt_inp_und_Platzhalter()
         Dim gui As Form_GUI = Starten()
         Dim verz As String = gui.programmverz & "jobs\"
-        File.WriteAllLines(verz & "crash.pc", {"# pc", "MSTAGE", "STAGE / 10 1200 40", "NAME PRESTRESS RUN", "STAGE / 20", "NAME CRASH", "PLY   /        1       9"})
+        File.WriteAllLines(verz & "crash.pc", {"# pc", "MSTAGE / 2", "STAGE / 10 1200 40", "NAME PRESTRESS RUN", "STAGE / 20", "NAME CRASH", "PLY   /        2", "PLY   /        1       9"})
         File.WriteAllText(verz & "opti.opt_inp", OPT_INP)
 
-        Dim crash As Job = gui.read_input_file(verz, "crash.pc")
+        Waehlen(gui, verz & "crash.pc")
+        Dim crash As Job = gui.job_in_definition
         Assert.Equal("CRASH", crash.project_type)
         Assert.Equal(2, crash.nr_stages)
         Assert.Equal({"PRESTRESS RUN", "CRASH"}, {crash.stage(1).stagename, crash.stage(2).stagename})
