@@ -196,6 +196,7 @@ Partial Public Class Form_GUI
 
                 If InStr(input, "GUI_BATCH_DIRECTORY") Then
                     gui_batch = Trim(Mid(input, InStr(input, "|") + 1, Len(input) - InStr(input, "|")))
+                    If Microsoft.VisualBasic.Strings.Right(gui_batch, 1) <> "\" Then gui_batch = gui_batch & "\"
                 End If
 
             End If

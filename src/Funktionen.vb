@@ -3,7 +3,7 @@ Module Funktionen
 
     ''' <summary>
     ''' Only direct children are searched, not nested controls. The result is an index into
-    ''' CurrentControl.Controls.
+    ''' CurrentControl.Controls, or -1 when no child has that name.
     ''' </summary>
     Public Function FindControl(ByVal ControlName As String, ByVal CurrentControl As Control) As Integer
         For Each e As Control In CurrentControl.Controls
@@ -13,6 +13,7 @@ Module Funktionen
                 End If
             End With
         Next
+        Return -1
     End Function
 
     ''' <summary>

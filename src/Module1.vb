@@ -36,7 +36,7 @@ Module Module1
 
         Dim new_job As Job
         new_job = gui.read_input_file(verz, modell)
-        new_job.optional_arguments = opt_arg
+        new_job.optional_arguments = opt_arg & new_job.optional_arguments
         ' Stages are indexed from 1 to nr_stages.
         For i = 1 To new_job.nr_stages
             ' For "MONO" the cores and solver type from the input file are kept. Otherwise nt must
@@ -92,6 +92,7 @@ Module Module1
             If gui.windows_netpath(i) = Left(job.filepath, 2) Then
                 gui.Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> " & "Simulation via Network (" & Left(job.filepath & job.filename, 2) & ") detected. Files will be copied to local..."
                 logdatei_schreiben(">>> " & "Simulation via Network (" & Left(job.filepath & job.filename, 2) & ") detected. Files will be copied to local...", gui)
+                kopie = True
 
                 If Not Len(Dir(gui.programmverz & "\TMP\" & "01", FileAttribute.Directory)) > 1 Then
                     Directory.CreateDirectory(gui.programmverz & "\TMP\" & "01")
@@ -204,8 +205,8 @@ Module Module1
         ' drive than the current one.
         file.Writeline("cd /D """ & job.filepath & """")
 
-        ' The copy runs only when the job goes to another host and a local slot was chosen; it
-        ' copies the network files into the current directory set by cd /D.
+        ' The copy runs when the job goes to another host or lies on a network drive, and a local
+        ' slot was chosen; it copies the network files into the current directory set by cd /D.
         If (kopie And Not UeberfS = UeberfSNetwork) Then
             file.Writeline("copy """ & UeberfSNetwork & "\*.*""")
         End If
@@ -366,11 +367,10 @@ Module Module1
 
             Datei.WriteLine("<threads>" & threads & "</threads>")
 
-            ' Any failure is swallowed silently, so callers get no signal that the job list was
-            ' not saved.
             Datei.Close()
         Catch e As Exception
-
+            ' As with the log, a failure shows a status bar warning and the queue goes on.
+            gui.StatusBar.Text = "Warning: Error writing job list"
         End Try
     End Sub
 

@@ -2,12 +2,13 @@ Public Class QueueTests
 
     <Fact>
     Public Sub Start_liest_Konfiguration_und_schreibt_Log_Doku_und_Batch()
-        Dim gui As Form_GUI = Starten("NUMBER_OF_CORES | 6")
+        Dim gui As Form_GUI = Starten("NUMBER_OF_CORES | 6", "GUI_BATCH_DIRECTORY | jobs")
         Assert.Equal(6, gui.number_of_cores)
         Assert.Equal("pamsolver", gui.solver_stamp_nor)
         Assert.StartsWith("#####", Log(gui))
         Assert.Contains("Documentation", File.ReadAllText(gui.programmverz & "Show documentation.cmd"))
-        Assert.Contains("queuestart.txt", File.ReadAllText(gui.gui_batch & "lorritor_queue_from_gui.bat"))
+        Assert.Contains("queuestart.txt", File.ReadAllText(gui.programmverz & "jobs/lorritor_queue_from_gui.bat"))
+        Assert.Equal(-1, FindControl("Label_Job17", gui))
         Assert.Equal("Queue inactive", gui.Label_Status.Text)
         Beenden(gui)
     End Sub
@@ -134,6 +135,13 @@ Public Class QueueTests
         Assert.Contains("Status:    NORMAL TERMINATION", Log(gui))
         Assert.Contains("cd /D """ & verz & """", File.ReadAllText(gui.programmverz & "jobs/Jobstart.cmd"))
         Assert.Equal({"stagename 0,0,""Loading"",0: -nt 2 -np 1 -sp", "stagename 0,0,""Reset"",1: -nt 2 -np 1 -dp"}, File.ReadAllLines(gui.programmverz & "jobs/gui.cfg"))
+
+        ' A job on a network drive runs in a local slot with its files copied there.
+        gui.windows_netpath(0) = Left(verz, 2)
+        guijob_auslesen("2", "netz.pre", Modell(gui, "netz"), gui, "", "SMP")
+        Warten(Function() Log(gui).Contains("Name:      netz.pre"))
+        Assert.True(File.Exists(gui.programmverz & "TMP/01/Jobstart.cmd"))
+        Assert.Equal(2, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
         Beenden(gui)
     End Sub
 End Class
