@@ -423,7 +423,7 @@ ende:
             ' writing below.
             Do
                 line_text2 = file_reader.ReadLine()
-                string_list.Add(line_text2)
+                If line_text2 IsNot Nothing Then string_list.Add(line_text2)
             Loop Until line_text2 Is Nothing
             file_reader.Close()
 
