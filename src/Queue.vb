@@ -76,10 +76,12 @@ Public Class Queue
             fortschritt_lesen(job)
         Next
 
-        ' Jobs start in list order: the first waiting job that does not fit holds back the others.
+        ' Jobs start in list order: the first waiting job that does not fit, or whose folder has a
+        ' running job (Jobstart.cmd and RUNNING are one per folder), holds back the others.
         Do While gui.qstatus And gui.list_of_waiting_jobs.Count > 0
             job = gui.list_of_waiting_jobs(0)
             If gui.threads + job.max_cores() > Math.Min(gui.number_of_cores, gui.number_of_lics) Or gui.list_of_running_jobs.Count >= 16 Then Exit Do
+            If gui.list_of_running_jobs.Exists(Function(laufend) laufend.filepath = job.filepath) Then Exit Do
             job_starten(job)
         Loop
 

@@ -136,12 +136,18 @@ Public Class QueueTests
         Assert.Contains("cd /D """ & verz & """", File.ReadAllText(gui.programmverz & "jobs/Jobstart.cmd"))
         Assert.Equal({"stagename 0,0,""Loading"",0: -nt 2 -np 1 -sp", "stagename 0,0,""Reset"",1: -nt 2 -np 1 -dp"}, File.ReadAllLines(gui.programmverz & "jobs/gui.cfg"))
 
+        ' Two jobs from one folder run one after the other, even where both would fit.
+        guijob_auslesen("1", "eins.pre", Modell(gui, "eins"), gui, "", "DMP")
+        guijob_auslesen("1", "zwei.pre", Modell(gui, "zwei"), gui, "", "DMP")
+        Warten(Function() Log(gui).Contains("Name:      zwei.pre"))
+        Assert.Equal(3, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
+
         ' A job on a network drive runs in a local slot with its files copied there.
         gui.windows_netpath(0) = Left(verz, 2)
         guijob_auslesen("2", "netz.pre", Modell(gui, "netz"), gui, "", "SMP")
         Warten(Function() Log(gui).Contains("Name:      netz.pre"))
         Assert.True(File.Exists(gui.programmverz & "TMP/01/Jobstart.cmd"))
-        Assert.Equal(2, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
+        Assert.Equal(4, Split(Log(gui), "Status:    NORMAL TERMINATION").Length - 1)
         Beenden(gui)
     End Sub
 End Class
