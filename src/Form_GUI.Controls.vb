@@ -63,4 +63,10 @@ Partial Class Form_GUI
     Friend WithEvents Button_Out15 As Button
     Friend WithEvents ProgressBar_Job15 As System.Windows.Forms.ProgressBar
     Friend WithEvents Label_Res15 As System.Windows.Forms.Label
+    Friend WithEvents Label_Job15 As Label
+    Friend WithEvents Button_Job14 As Button
+    Friend WithEvents Button_Out14 As Button
+    Friend WithEvents ProgressBar_Job14 As ProgressBar
+    Friend WithEvents Label_Res14 As Label
+    Friend WithEvents Label_Job14 As Label
 End Class
