@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Net
 
-Module Module1
+Module Queuefunktionen
 
     '----------------------------------------------------------------------------------------------------
     Public Sub guijob_auslesen(ByVal nt As String, ByVal pre As String, ByVal verz As String, ByVal gui As Form_GUI, ByVal opt_arg As String, ByVal dmp_smp As String)
