@@ -41,7 +41,7 @@ Partial Public Class Form_GUI
         Dim index_list_below As Integer
         Dim z As Integer
         Dim gruppen_index_list_below As Integer
-        Dim vz_gruppen_index_list_below As Integer
+        Dim versatz_list_below As Integer
         Dim vz_index_list_below As Integer
         Dim tempjob As Job
         Dim selected_stage As Stage
@@ -56,7 +56,7 @@ Partial Public Class Form_GUI
             End If
         Next
 
-        ' At the top of the list nothing is swapped, so vz_gruppen_index_list_below stays 0 and
+        ' At the top of the list nothing is swapped, so versatz_list_below stays 0 and
         ' the same row is selected again after the refresh.
         If gruppen_index_list_below = 0 Then GoTo ende
         'Tauschen
@@ -66,13 +66,13 @@ Partial Public Class Form_GUI
         ' For example, if a 3-stage neighbour moves down and row 5 was selected, row 2 is
         ' selected.
         list_of_waiting_jobs(gruppen_index_list_below) = list_of_waiting_jobs(gruppen_index_list_below - 1)
-        vz_gruppen_index_list_below = list_of_waiting_jobs(gruppen_index_list_below).nr_stages
+        versatz_list_below = list_of_waiting_jobs(gruppen_index_list_below).nr_stages
         list_of_waiting_jobs(gruppen_index_list_below - 1) = tempjob
 
 ende:
         update_ListboxJoblist()
         'Index wieder setzen
-        index_list_below = vz_index_list_below - vz_gruppen_index_list_below
+        index_list_below = vz_index_list_below - versatz_list_below
         ListBox_Joblist.SetSelected(index_list_below, True)
 
     End Sub
@@ -84,7 +84,7 @@ ende:
         Dim index_list_below As Integer
         Dim z As Integer
         Dim gruppen_index_list_below As Integer
-        Dim vz_gruppen_index_list_below As Integer
+        Dim versatz_list_below As Integer
         Dim vz_index_list_below As Integer
         Dim tempjob As Job
         Dim selected_stage As Stage
@@ -107,14 +107,14 @@ ende:
         ' Swap with the job below. The selection moves down by the stage count of the neighbour
         ' that moved up. For example, if a 2-stage neighbour moves up, row 4 becomes row 6.
         list_of_waiting_jobs(gruppen_index_list_below) = list_of_waiting_jobs(gruppen_index_list_below + 1)
-        vz_gruppen_index_list_below = list_of_waiting_jobs(gruppen_index_list_below).nr_stages
+        versatz_list_below = list_of_waiting_jobs(gruppen_index_list_below).nr_stages
         list_of_waiting_jobs(gruppen_index_list_below + 1) = tempjob
 
 ende:
         update_ListboxJoblist()
 
         'Index wieder setzen
-        index_list_below = vz_index_list_below + vz_gruppen_index_list_below
+        index_list_below = vz_index_list_below + versatz_list_below
         ListBox_Joblist.SetSelected(index_list_below, True)
 
     End Sub
@@ -406,8 +406,8 @@ ende:
 
     Sub write_cfg(ByVal job As Job)
         Dim in_file_name As String
-        Dim fItem As Object
-        Dim fItem_mit_pfad As Object
+        Dim fso As Object
+        Dim cfg_file As Object
         Dim i As Integer
         Dim line_text As String
         Dim line_text2 As String
@@ -486,8 +486,8 @@ ende:
             ' overwrites an existing file and writes ASCII because its unicode argument is False.
             in_file_name = job.filepath & job.cfgfile
 
-            fItem = CreateObject("Scripting.FileSystemObject")
-            fItem_mit_pfad = fItem.CreateTextFile(in_file_name, True, False)
+            fso = CreateObject("Scripting.FileSystemObject")
+            cfg_file = fso.CreateTextFile(in_file_name, True, False)
             ' Stages are numbered from 1 to nr_stages, one line per stage.
             For i = 1 To job.nr_stages
                 line_text = "stagename " & job.stage(i).stagename & ": " & job.stage(i).get_solver_param
@@ -495,9 +495,9 @@ ende:
                 If job.stage(i).stagename = "unknown stage" Then
                     line_text = "stageanalysistype old_implicit: " & Replace(job.stage(i).get_solver_param, "-sp", "-dp") & vbCrLf & "stageanalysistype implicit: " & Replace(job.stage(i).get_solver_param, "-sp", "-dp") & vbCrLf & "stageanalysistype explicit: " & job.stage(i).get_solver_param
                 End If
-                fItem_mit_pfad.Writeline(line_text)
+                cfg_file.Writeline(line_text)
             Next i
-            fItem_mit_pfad.Close()
+            cfg_file.Close()
         End If
 
     End Sub
@@ -697,7 +697,7 @@ ErrorHandler:
     ''' </summary>
     Private Sub Button_JobXX_Click(button_nr As Integer)
 
-        Dim fso, fj As Object
+        Dim fso, stop_file As Object
         Dim Job As Job
 
         Job = list_of_running_jobs(button_nr - 1)
@@ -705,27 +705,27 @@ ErrorHandler:
             fso = CreateObject("Scripting.FileSystemObject")
             ' Optimizer runs are stopped by writing "STOP" into <name>.opt_qst next to the input
             ' file. An existing file is overwritten.
-            fj = fso.CreateTextFile(Job.filepath & Strings.Left(Job.filename, InStrRev(Job.filename, ".") - 1) & ".opt_qst", True, False)
-            If fj Is Nothing Then
+            stop_file = fso.CreateTextFile(Job.filepath & Strings.Left(Job.filename, InStrRev(Job.filename, ".") - 1) & ".opt_qst", True, False)
+            If stop_file Is Nothing Then
                 Exit Sub
             Else
                 Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> Simulation '" & Job.filename & "' will be stopped. Please wait..."
                 logdatei_schreiben(">>> Simulation '" & Job.filename & "' will be stopped. Please wait...", Me)
-                fj.Writeline("STOP")
-                fj.Close()
+                stop_file.Writeline("STOP")
+                stop_file.Close()
             End If
         Else
             fso = CreateObject("Scripting.FileSystemObject")
             ' Other runs are stopped by writing "EXIT" into a file named "signal" in the job
             ' folder.
-            fj = fso.CreateTextFile(Job.filepath & "signal", True, False)
-            If fj Is Nothing Then
+            stop_file = fso.CreateTextFile(Job.filepath & "signal", True, False)
+            If stop_file Is Nothing Then
                 Exit Sub
             Else
                 Label_Log.Text = Format(Today, "d.MM.") & " | " & Format(TimeOfDay, "HH:mm") & " >>> Simulation '" & Job.filename & "' will be stopped. Please wait..."
                 logdatei_schreiben(">>> Simulation '" & Job.filename & "' will be stopped. Please wait...", Me)
-                fj.Writeline("EXIT")
-                fj.Close()
+                stop_file.Writeline("EXIT")
+                stop_file.Close()
             End If
         End If
 

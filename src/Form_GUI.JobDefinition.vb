@@ -14,7 +14,7 @@ Partial Public Class Form_GUI
     ''' </summary>
     Private Sub Button_Pickpre_Click(sender As Object, e As EventArgs) Handles Button_Pickpre.Click
 
-        Dim Filename_att As String
+        Dim Filename_pre As String
         Dim Filename_prestate_in As String
         Dim Filename_prestate_out As String
         Dim Path_pre As String
@@ -35,36 +35,36 @@ Partial Public Class Form_GUI
             openFiledialog_pre.FileName = Replace(openFiledialog_pre.FileName, "/", "\")
 
             'liest den Filenamen (ohne den ganzen Pfad) aus
-            Filename_att = Microsoft.VisualBasic.Right(openFiledialog_pre.fileName, Len(openFiledialog_pre.fileName) - InStrRev(openFiledialog_pre.fileName, "\"))
+            Filename_pre = Microsoft.VisualBasic.Right(openFiledialog_pre.FileName, Len(openFiledialog_pre.FileName) - InStrRev(openFiledialog_pre.FileName, "\"))
 
             'liest den Pfad des Files aus (als String)
-            Path_pre = Microsoft.VisualBasic.Left(openFiledialog_pre.fileName, InStrRev(openFiledialog_pre.fileName, "\") - 1)
+            Path_pre = Microsoft.VisualBasic.Left(openFiledialog_pre.FileName, InStrRev(openFiledialog_pre.FileName, "\") - 1)
 
             ' This is used only for .pre files. "model.pre" gives "model*.res".
-            Filename_prestate_in = Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 4) & "*.res"
+            Filename_prestate_in = Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 4) & "*.res"
             Filename_prestate_out = ""
             File_ergebnis2 = ""
 
-            If InStr(Filename_att, ".pc") > 0 Then
+            If InStr(Filename_pre, ".pc") > 0 Then
                 ' "model.pc" gives "model*.DSY" and "model*_RESULT.erfh5".
-                Filename_prestate_out = Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 3) & "*.DSY"
-                File_ergebnis2 = Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 3) & "*_RESULT.erfh5"
+                Filename_prestate_out = Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 3) & "*.DSY"
+                File_ergebnis2 = Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 3) & "*_RESULT.erfh5"
             End If
 
-            If InStr(Filename_att, ".opt_inp") > 0 Then
+            If InStr(Filename_pre, ".opt_inp") > 0 Then
                 ' "run.opt_inp" gives "run*.opt_out" and "run*_outifo.lis".
-                Filename_prestate_out = Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 8) & "*.opt_out"
-                File_ergebnis2 = Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 8) & "*_outifo.lis"
+                Filename_prestate_out = Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 8) & "*.opt_out"
+                File_ergebnis2 = Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 8) & "*_outifo.lis"
             End If
 
 
-            If InStr(Filename_att, ".pre") > 0 Then
-                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 4) & ".out"  'Ergebnis1 wenn Datei = pre, ist es zB. CRCRPB89_18000.out
-            ElseIf InStr(Filename_att, ".pc") > 0 Then
-                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 3) & ".out"  'Ergebnis1 wenn Datei = pc, ist es zB. CRCRPC17.out
+            If InStr(Filename_pre, ".pre") > 0 Then
+                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 4) & ".out"  'Ergebnis1 wenn Datei = pre, ist es zB. CRCRPB89_18000.out
+            ElseIf InStr(Filename_pre, ".pc") > 0 Then
+                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 3) & ".out"  'Ergebnis1 wenn Datei = pc, ist es zB. CRCRPC17.out
             Else
                 ' Any name without ".pre" or ".pc" is treated as opt_inp here.
-                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_att, Len(Filename_att) - 8) & "_outifo.lis"   'Ergebnis1 wenn Datei = opt_inp, ist es zb. virtension_prestress_outinfo.lis
+                File_ergebnis1 = Path_pre & "\" & Microsoft.VisualBasic.Left(Filename_pre, Len(Filename_pre) - 8) & "_outifo.lis"   'Ergebnis1 wenn Datei = opt_inp, ist es zb. virtension_prestress_outinfo.lis
             End If
 
             Try
@@ -83,14 +83,14 @@ Partial Public Class Form_GUI
 
             Catch ex As Exception
                 ' Any exception while opening the file leads to this message, not only a lock.
-                MsgBox("The chosen model '" & Filename_att & "' is already running." & vbCr & "Please choose another simulation model.", MsgBoxStyle.Information, "LORRITOR Queuing-System")
+                MsgBox("The chosen model '" & Filename_pre & "' is already running." & vbCr & "Please choose another simulation model.", MsgBoxStyle.Information, "LORRITOR Queuing-System")
                 Exit Sub
             End Try
 
-            If InStr(Filename_att, ".pre") > 0 Then
+            If InStr(Filename_pre, ".pre") > 0 Then
                 ' Dir with a wildcard returns the first match, or "" when there is none.
                 If Dir(Path_pre & "\" & Filename_prestate_in) <> "" Then
-                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_att & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
+                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_pre & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
 
                     Else
                         ' Only No leaves. The list and job_in_definition keep the previous job.
@@ -99,9 +99,9 @@ Partial Public Class Form_GUI
                 End If
             End If
 
-            If InStr(Filename_att, ".pc") > 0 Then
+            If InStr(Filename_pre, ".pc") > 0 Then
                 If Dir(Path_pre & "\" & Filename_prestate_out) <> "" Or Dir(Path_pre & "\" & File_ergebnis2) <> "" Then
-                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_att & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
+                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_pre & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
 
                     Else
                         Exit Sub
@@ -109,9 +109,9 @@ Partial Public Class Form_GUI
                 End If
             End If
 
-            If InStr(Filename_att, ".opt_inp") > 0 Then
+            If InStr(Filename_pre, ".opt_inp") > 0 Then
                 If Dir(Path_pre & "\" & Filename_prestate_out) <> "" Or Dir(Path_pre & "\" & File_ergebnis2) <> "" Then
-                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_att & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
+                    If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_pre & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
 
                     Else
                         Exit Sub
@@ -127,7 +127,7 @@ Partial Public Class Form_GUI
         ' The default optional arguments from the Configuration file come before anything
         ' read_input_file appended, such as " -lic DIST ".
         ListBox_Job.Items.Clear()
-        job_in_definition = read_input_file(Path_pre & "\", Filename_att)
+        job_in_definition = read_input_file(Path_pre & "\", Filename_pre)
         job_in_definition.optional_arguments = default_opt_arg & job_in_definition.optional_arguments
         'pruefen ob eine Eingabedatei gefunden wurde
         If job_in_definition.nr_stages = 1 AndAlso job_in_definition.stage(1).stagename = "unknown stage" Then
@@ -136,13 +136,13 @@ Partial Public Class Form_GUI
             lblPrefile.Text = "No *.att file found."
             lblPrefile.BackColor = Color.Red
         Else
-            If InStr(Filename_att, ".pre") > 0 Then
+            If InStr(Filename_pre, ".pre") > 0 Then
                 lblPrefile.Text = "Based on att-file"
             End If
-            If InStr(Filename_att, ".pc") > 0 Then
+            If InStr(Filename_pre, ".pc") > 0 Then
                 lblPrefile.Text = "Based on pc-file"
             End If
-            If InStr(Filename_att, ".opt_inp") > 0 Then
+            If InStr(Filename_pre, ".opt_inp") > 0 Then
                 lblPrefile.Text = "Based on opt_inp-file"
             End If
             lblPrefile.BackColor = Color.LightGreen
@@ -171,15 +171,15 @@ Partial Public Class Form_GUI
     ''' </summary>
     Public Function read_input_file(verzeichnis As String, datei As String) As Job
         Dim returnjob As Job
-        Dim winsys
         Dim fso
+        Dim input_file
         Dim openFiledialog_pre As New OpenFileDialog
         Dim helptext As String = ""
         Dim helptext_busin As String = ""
 
         Dim Filename As String
         Dim process As Integer
-        Dim input_file As String
+        Dim input_line As String
 
         Dim nr_first_stage As Integer
         Dim this_stage As Stage
@@ -222,44 +222,44 @@ Partial Public Class Form_GUI
             helptext_busin = ""
 
             'öffnet die Eingabedatei zum Lesen
-            winsys = CreateObject("Scripting.FileSystemObject")
+            fso = CreateObject("Scripting.FileSystemObject")
 
             ' In FileSystemObject, 1 opens the file for reading, and 0 means it is not created
             ' when missing.
-            fso = winsys.OpenTextFile(verzeichnis & "\" & Filename, 1, 0)
+            input_file = fso.OpenTextFile(verzeichnis & "\" & Filename, 1, 0)
 
             ' This first line is read and never tested, because the loop reads the next line
             ' before it checks anything.
-            input_file = Trim(fso.readline())
+            input_line = Trim(input_file.readline())
 
             ' The branches below may read an extra line (DEF_SOLVER without "=", STAGE, host/task).
             ' That extra line is not checked against the other patterns in the same pass.
-            Do While (Not fso.AtEndOfStream)
+            Do While (Not input_file.AtEndOfStream)
 
-                input_file = Trim(fso.readline())
+                input_line = Trim(input_file.readline())
                 '--------------------------------------------------------------------------------------------------------- PRE
                 If InStr(datei, ".pre") > 0 Then
 
-                    If InStr(input_file, "DEF_SOLVER") > 0 Then
+                    If InStr(input_line, "DEF_SOLVER") > 0 Then
                         'project_type: "DEF_SOLVER = AUTO" holds it, a DEF_SOLVER line without "=" is followed by it
-                        If InStr(input_file, "=") = 0 Then input_file = Trim(fso.readline())
-                        returnjob.project_type = Trim(Mid(input_file, InStr(input_file, "=") + 1, Len(input_file) - InStr(input_file, "=")))
+                        If InStr(input_line, "=") = 0 Then input_line = Trim(input_file.readline())
+                        returnjob.project_type = Trim(Mid(input_line, InStr(input_line, "=") + 1, Len(input_line) - InStr(input_line, "=")))
                     End If
 
-                    If InStr(input_file, "FIRST_STAGE_ID =") > 0 Then
+                    If InStr(input_line, "FIRST_STAGE_ID =") > 0 Then
                         ' The text after "=" is converted to Integer, so a non-numeric value
                         ' throws.
-                        nr_first_stage = Trim(Mid(input_file, InStr(input_file, "=") + 1, Len(input_file) - InStr(input_file, "=")))
+                        nr_first_stage = Trim(Mid(input_line, InStr(input_line, "=") + 1, Len(input_line) - InStr(input_line, "=")))
                         first_stage_id = nr_first_stage
                         returnjob.nr_first_stage = first_stage_id
                     End If
 
-                    If InStr(input_file, "DEF_STAGE(") > 0 Or InStr(input_file, "DEF_STAGE_CONT(") > 0 Then    'STAGENAMEN
+                    If InStr(input_line, "DEF_STAGE(") > 0 Or InStr(input_line, "DEF_STAGE_CONT(") > 0 Then    'STAGENAMEN
 
                         this_stage = New Stage
                         ' This takes everything between the "(" and the last character.
                         ' DEF_STAGE(0,0,"Reset",1) gives 0,0,"Reset",1.
-                        this_stage.stagename = Mid(input_file, InStr(input_file, "(") + 1, Len(input_file) - InStr(input_file, "(") - 1)
+                        this_stage.stagename = Mid(input_line, InStr(input_line, "(") + 1, Len(input_line) - InStr(input_line, "(") - 1)
                         this_stage.cores = default_nt                                           'DEFAULT NUMBER OF CORES
                         returnjob.add_stage(this_stage)
                         ' With FIRST_STAGE_ID = 1 the stages get 1, 2, 3 and so on (without it 0, 1,
@@ -275,13 +275,13 @@ Partial Public Class Form_GUI
 
                     End If
 
-                    If InStr(input_file, "CALCULATION_TYPE = IMPLICIT") > 0 Or InStr(input_file, "CALCULATION_TYPE = ADVANCED_IMPLICIT") > 0 Then
+                    If InStr(input_line, "CALCULATION_TYPE = IMPLICIT") > 0 Or InStr(input_line, "CALCULATION_TYPE = ADVANCED_IMPLICIT") > 0 Then
                         ' This applies to the stage opened by the latest DEF_STAGE line.
                         this_stage.is_implicit = True
                     End If
 
-                    If InStr(input_file, "STATES_TOTAL_NUMBER =") > 0 Or InStr(input_file, "STATES_:_TOTAL_NUMBER =") > 0 Then
-                        this_stage.nr_states = Trim(Mid(input_file, InStr(input_file, "=") + 1, Len(input_file) - InStr(input_file, "=")))
+                    If InStr(input_line, "STATES_TOTAL_NUMBER =") > 0 Or InStr(input_line, "STATES_:_TOTAL_NUMBER =") > 0 Then
+                        this_stage.nr_states = Trim(Mid(input_line, InStr(input_line, "=") + 1, Len(input_line) - InStr(input_line, "=")))
                     End If
                     'Wenn PRE erst mit dem Form aufgebaut ist: 
                     'DEF_STAGE(0,0,"Reset",1)                                  / DEF_STAGE(process,rerun_process,comment,linked_to_previous_stage)
@@ -307,13 +307,13 @@ Partial Public Class Form_GUI
                     '(optional) NCPU / 8, 2 nehm ich default, brauche ich nicht
                     'PRESMAL = ASR / 1, 999999999, 100000, 10000, 1000, 1
 
-                    If InStr(input_file, "SOLVER ") > 0 Then
+                    If InStr(input_line, "SOLVER ") > 0 Then
                         ' Position 7 is absolute, so "SOLVER" must open the trimmed line. "SOLVER
                         ' IMPLICIT" gives "IMPLICIT".
-                        returnjob.project_type = Trim(Mid(input_file, 7, Len(input_file)))
+                        returnjob.project_type = Trim(Mid(input_line, 7, Len(input_line)))
                     End If
 
-                    If InStr(input_file, "MSTAGE") > 0 Then
+                    If InStr(input_line, "MSTAGE") > 0 Then
                         ' Once MSTAGE is seen, pc_stage stays True for the rest of the file.
                         ' Earlier STAGE lines are not taken, and the ANALYSIS and TITLE branches
                         ' stop creating or renaming stages.
@@ -321,21 +321,21 @@ Partial Public Class Form_GUI
                     End If
 
                     ' Only a line that opens with "STAGE / " matches here, not "MSTAGE / ".
-                    If InStr(input_file, "STAGE / ") = 1 And pc_stage Then
+                    If InStr(input_line, "STAGE / ") = 1 And pc_stage Then
                         this_stage = New Stage
                         returnjob.add_stage(this_stage)
                         ' The text after "STAGE / " is split on blanks, and the first token is
                         ' converted to the stage id.
-                        string_array = Split(Trim(Mid(input_file, 8, Len(input_file))), " ")
+                        string_array = Split(Trim(Mid(input_line, 8, Len(input_line))), " ")
                         this_stage.stage_id = string_array(0)
                         ' The line after STAGE holds the name. Its first four characters are
                         ' dropped, and inner blanks are kept.
-                        input_file = Trim(fso.readline())
-                        this_stage.stagename = Trim(Mid(input_file, 5, Len(input_file)))                'PRESTRESS können ein leerzeichen haben, das muss jedenfalls bleiben
+                        input_line = Trim(input_file.readline())
+                        this_stage.stagename = Trim(Mid(input_line, 5, Len(input_line)))                'PRESTRESS können ein leerzeichen haben, das muss jedenfalls bleiben
                         this_stage.cores = default_nt                                                   'DEFAULT VALUE
                     End If
 
-                    If InStr(input_file, "ANALYSIS ") > 0 And Not pc_stage Then
+                    If InStr(input_line, "ANALYSIS ") > 0 And Not pc_stage Then
                         this_stage = New Stage
                         returnjob.add_stage(this_stage)
                         ' Without MSTAGE, every ANALYSIS line opens a new stage with id 1. Its
@@ -345,21 +345,21 @@ Partial Public Class Form_GUI
                         this_stage.cores = default_nt                                                   'DEFAULT VALUE
                     End If
 
-                    If InStr(input_file, "TITLE / ") > 0 And Not pc_stage Then
+                    If InStr(input_line, "TITLE / ") > 0 And Not pc_stage Then
                         ' "TITLE / Crash run" gives "Crash run".
-                        this_stage.stagename = Trim(Mid(input_file, 8, Len(input_file)))
+                        this_stage.stagename = Trim(Mid(input_line, 8, Len(input_line)))
                     End If
 
-                    If InStr(input_file, "ANALYSIS ") > 0 And InStr(input_file, "IMPLICIT") > 0 Then
+                    If InStr(input_line, "ANALYSIS ") > 0 And InStr(input_line, "IMPLICIT") > 0 Then
                         this_stage.is_implicit = True
                     End If
 
 
                     'needed to check DIST or SMP
                     'PLY   / INTERNAL_PRE_LOADING, 0, 4,,, 9,  IGNORE, 0, 0, 0, 0
-                    If InStr(input_file, "PLY   / ") > 0 Then
+                    If InStr(input_line, "PLY   / ") > 0 Then
                         'hier müssen die fixen Positionen in der Zeile übereinstimmen. Pos 17, und 8 Zeichen lang. oder blanks
-                        If Val(Mid(input_file, 17, 8)) = 9 Then  ' the interactive license type must be 9 corrsonding to PLY_SPM_MPP_DP....           
+                        If Val(Mid(input_line, 17, 8)) = 9 Then  ' the interactive license type must be 9 corrsonding to PLY_SPM_MPP_DP....           
                             ' This is appended once for each matching PLY line.
                             returnjob.optional_arguments = returnjob.optional_arguments & " -lic DIST "
                         End If
@@ -368,42 +368,42 @@ Partial Public Class Form_GUI
                     '--------------------------------------------------------------------------------------------------------- OPT
                 ElseIf InStr(datei, ".opt_inp") > 0 Then
 
-                    If InStr(input_file, "host") > 0 And InStr(input_file, "task") > 0 Then
+                    If InStr(input_line, "host") > 0 And InStr(input_line, "task") > 0 Then
 
                         this_stage = New Stage
                         returnjob.add_stage(this_stage)
                         ' The name starts two characters after "=", so it may contain blanks.
-                        this_stage.stagename = Mid(input_file, InStr(input_file, "=") + 2, Len(input_file))          'das mit den blanks geht nicht... weil, leerzeichen dürfen im stagenamen auch sein (zb Hat Effusionsraten geändert, dh nach dem "Hat" gehts los mit dem name  
+                        this_stage.stagename = Mid(input_line, InStr(input_line, "=") + 2, Len(input_line))          'das mit den blanks geht nicht... weil, leerzeichen dürfen im stagenamen auch sein (zb Hat Effusionsraten geändert, dh nach dem "Hat" gehts los mit dem name  
 
                         '------------------------------------------------------------ alle (4) werte auslesen von den stages und stagename vereinbaren
-                        input_file = Trim(fso.readline())
+                        input_line = Trim(input_file.readline())
                         ' InStr returns a position. Any nonzero position counts as True.
-                        If InStr(input_file, "SOLVER_PRECISION|DOUBLE") Then this_stage.precision = "DP"
-                        If InStr(input_file, "SOLVER_PRECISION|SINGLE") Then this_stage.precision = "SP"
+                        If InStr(input_line, "SOLVER_PRECISION|DOUBLE") Then this_stage.precision = "DP"
+                        If InStr(input_line, "SOLVER_PRECISION|SINGLE") Then this_stage.precision = "SP"
 
-                        If InStr(input_file, "SOLVER_TYPE|DMP") Then this_stage.solvertype = "DMP"
-                        If InStr(input_file, "SOLVER_TYPE|SMP") Then this_stage.solvertype = "SMP"
-                        If InStr(input_file, "SOLVER_TYPE|MONO") Then this_stage.solvertype = "MONO"
+                        If InStr(input_line, "SOLVER_TYPE|DMP") Then this_stage.solvertype = "DMP"
+                        If InStr(input_line, "SOLVER_TYPE|SMP") Then this_stage.solvertype = "SMP"
+                        If InStr(input_line, "SOLVER_TYPE|MONO") Then this_stage.solvertype = "MONO"
 
-                        If InStr(input_file, "PROC_COUNT|") Then
+                        If InStr(input_line, "PROC_COUNT|") Then
                             ' The value lies between "PROC_COUNT|" (11 characters) and the next
                             ' "|", so "PROC_COUNT|8|" gives 8. A closing "|" must follow the
                             ' value.
-                            this_stage.cores = Mid(input_file, InStr(input_file, "PROC_COUNT|") + 11, InStr(InStr(input_file, "PROC_COUNT|") + 11, input_file, "|") - (InStr(input_file, "PROC_COUNT|") + 11))
+                            this_stage.cores = Mid(input_line, InStr(input_line, "PROC_COUNT|") + 11, InStr(InStr(input_line, "PROC_COUNT|") + 11, input_line, "|") - (InStr(input_line, "PROC_COUNT|") + 11))
                         Else 'PROC_COUNT ist optional (für opt cores gilt default 1)...
                             this_stage.cores = 1
                         End If
                         ' This reads the settings line fetched above, not the host/task line.
-                        If InStr(input_file, "iterations.max_count") > 0 Then
-                            returnjob.max_iterations = Mid(input_file, InStr(input_file, "=") + 2, Len(input_file))          'das mit den blanks dürfte hier passen, weil die Zahl muss nach einem Leerzeichen anfangen
+                        If InStr(input_line, "iterations.max_count") > 0 Then
+                            returnjob.max_iterations = Mid(input_line, InStr(input_line, "=") + 2, Len(input_line))          'das mit den blanks dürfte hier passen, weil die Zahl muss nach einem Leerzeichen anfangen
                         End If
                     End If
                 End If
             Loop
 
-            fso.Close()
+            input_file.Close()
+            input_file = Nothing
             fso = Nothing
-            winsys = Nothing
 
         Else
 

@@ -5,7 +5,7 @@ Partial Public Class Form_GUI
 
     Private Sub Form_GUI_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim ObjWriter, ObjFSO As Object
+        Dim ObjWriter, ObjReader, ObjFSO As Object
         Dim input As String
         Dim i, j, k As Integer
 
@@ -58,16 +58,16 @@ Partial Public Class Form_GUI
         'Configuration-File einlesen :
 
         ObjFSO = CreateObject("Scripting.FileSystemObject")
-        ObjWriter = ObjFSO.OpenTextFile(programmverz & "Configuration.cfg")
+        ObjReader = ObjFSO.OpenTextFile(programmverz & "Configuration.cfg")
 
         i = 0
         j = 0
         k = 0
 
         ' Settings missing from the file keep the standard values set above.
-        Do While ObjWriter.AtEndOfStream <> True
+        Do While ObjReader.AtEndOfStream <> True
 
-            input = Trim(ObjWriter.readline)
+            input = Trim(ObjReader.readline)
             If Microsoft.VisualBasic.Strings.Left(input, 1) <> "#" Then
 
                 ' Keys are matched anywhere in the line, not only at its start, so one line can
@@ -203,8 +203,8 @@ Partial Public Class Form_GUI
 
         Loop
 
-        ObjWriter.Close()
-        ObjWriter = Nothing
+        ObjReader.Close()
+        ObjReader = Nothing
         ObjFSO = Nothing
 
         ' Erzeugen einer Batch, die die Datei queuestart.txt mit Standard-PAM-QUEUE
