@@ -577,14 +577,12 @@ ende:
         If ListBox_Job.Items.Count = 0 Then Exit Sub
         Dim i As Integer
         Dim S As Stage
-        Dim cores As Integer
 
         For i = 0 To ListBox_Job.SelectedIndices.Count - 1
             S = ListBox_Job.Items(ListBox_Job.SelectedIndices(i))
-            cores = S.cores
             ' The core count is capped at the smaller of the machine's cores and the available
             ' licences. For example, with 8 cores and 4 licences the maximum is 4.
-            If cores < Math.Min(number_of_cores, number_of_lics) Then S.cores = S.cores + 1
+            If S.cores < Math.Min(number_of_cores, number_of_lics) Then S.cores = S.cores + 1
         Next
         ListBox_Job.Refresh()
     End Sub
@@ -593,13 +591,11 @@ ende:
         If ListBox_Job.Items.Count = 0 Then Exit Sub
         Dim i As Integer
         Dim S As Stage
-        Dim cores As Integer
 
         For i = 0 To ListBox_Job.SelectedIndices.Count - 1
             S = ListBox_Job.Items(ListBox_Job.SelectedIndices(i))
-            cores = S.cores
             ' At least one core is kept per stage.
-            If cores > 1 Then S.cores = S.cores - 1
+            If S.cores > 1 Then S.cores = S.cores - 1
         Next
         ListBox_Job.Refresh()
     End Sub
@@ -630,7 +626,7 @@ ende:
         ' If Shell fails, for example when notepad cannot be started, the message box is shown
         ' instead of an unhandled error.
         On Error GoTo ErrorHandler
-        Dim process_id As Integer = Shell("notepad.exe """ & programmverz & "\LORRITOR Queuing-System.log""", AppWinStyle.NormalFocus)
+        Shell("notepad.exe """ & programmverz & "\LORRITOR Queuing-System.log""", AppWinStyle.NormalFocus)
         Exit Sub
 ErrorHandler:
         MsgBox("Logfile not found.", vbInformation)
@@ -638,7 +634,7 @@ ErrorHandler:
 
     Private Sub MenuItem_Doku_Click(sender As System.Object, e As System.EventArgs) Handles MenuItem_Doku.Click
         ' The command script runs hidden so no console window appears.
-        Dim process_id As Integer = Shell("cmd.exe /c """ & programmverz & "\Show documentation.cmd""", AppWinStyle.Hide)
+        Shell("cmd.exe /c """ & programmverz & "\Show documentation.cmd""", AppWinStyle.Hide)
     End Sub
 #End Region
 
@@ -785,11 +781,10 @@ ErrorHandler:
     ''' </summary>
     Private Sub Button_OutXX_Click(button_nr As Integer)
         Dim Job As Job
-        Dim process_id As Integer
 
         On Error GoTo ErrorHandler
         Job = list_of_running_jobs(button_nr - 1)
-        process_id = Shell("notepad.exe """ & Job.filepath & Job.outfile() & """", AppWinStyle.NormalFocus)
+        Shell("notepad.exe """ & Job.filepath & Job.outfile() & """", AppWinStyle.NormalFocus)
         Exit Sub
 ErrorHandler:
         MsgBox("Out-file not found.", vbInformation)

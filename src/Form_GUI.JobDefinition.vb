@@ -173,15 +173,9 @@ Partial Public Class Form_GUI
         Dim returnjob As Job
         Dim fso
         Dim input_file
-        Dim openFiledialog_pre As New OpenFileDialog
-        Dim helptext As String = ""
-        Dim helptext_busin As String = ""
-
         Dim Filename As String
-        Dim process As Integer
         Dim input_line As String
 
-        Dim nr_first_stage As Integer
         Dim this_stage As Stage
         Dim first_stage_id As Integer
         Dim this_stage_id As Integer = 0
@@ -216,10 +210,8 @@ Partial Public Class Form_GUI
                 returnjob.project_type = "AUTOSTAMP"
             End If
 
-            process = 0
             ' This resets the form-level time.
             time = 0
-            helptext_busin = ""
 
             'öffnet die Eingabedatei zum Lesen
             fso = CreateObject("Scripting.FileSystemObject")
@@ -249,8 +241,7 @@ Partial Public Class Form_GUI
                     If InStr(input_line, "FIRST_STAGE_ID =") > 0 Then
                         ' The text after "=" is converted to Integer, so a non-numeric value
                         ' throws.
-                        nr_first_stage = Trim(Mid(input_line, InStr(input_line, "=") + 1, Len(input_line) - InStr(input_line, "=")))
-                        first_stage_id = nr_first_stage
+                        first_stage_id = Trim(Mid(input_line, InStr(input_line, "=") + 1, Len(input_line) - InStr(input_line, "=")))
                         returnjob.nr_first_stage = first_stage_id
                     End If
 

@@ -7,7 +7,7 @@ Module Funktionen
     ''' </summary>
     Public Function FindControl(ByVal ControlName As String, ByVal CurrentControl As Control) As Integer
         For Each e As Control In CurrentControl.Controls
-            With CType(e, Control)
+            With e
                 If .Name = ControlName Then
                     Return CurrentControl.Controls.IndexOf(e)
                 End If

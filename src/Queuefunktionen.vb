@@ -7,18 +7,8 @@ Module Queuefunktionen
     Public Sub guijob_auslesen(ByVal nt As String, ByVal pre As String, ByVal verz As String, ByVal gui As Form_GUI, ByVal opt_arg As String, ByVal dmp_smp As String)
         '----------------------------------------------------------------------------------------------------
 
-        Dim ausgabeverz As String
-
-        Dim fileZeile As String
-        Dim a, j, i As Integer
-
-        Dim Tausch As String
-
-        Dim Eingabedatei As Integer
-        Dim solvertyp As String
-        Dim mstart_prec As String
+        Dim i As Integer
         Dim modell As String = ""
-        Dim cores As Integer
 
         ' Ermitteln des Modellnamens:
 
@@ -67,7 +57,6 @@ Module Queuefunktionen
         '--------------------------------
         Dim fso As Object                        'Dateisystemobjekt von Windows
         Dim file As Object
-        Dim netzwerk_verzeichnis_gefunden As Boolean
         Dim aufruf As String
 
 
