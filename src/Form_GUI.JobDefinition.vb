@@ -1,9 +1,4 @@
 Imports System.IO
-Imports System.ComponentModel
-Imports System.Security.Policy
-Imports System.Timers
-Imports System.Windows.Forms.ComponentModel.Com2Interop
-Imports Microsoft.VisualBasic.CallType
 
 Partial Public Class Form_GUI
     Inherits System.Windows.Forms.Form

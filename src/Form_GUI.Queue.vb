@@ -1,6 +1,3 @@
-Imports System.Drawing.Drawing2D
-
-
 Partial Public Class Form_GUI
     Inherits Form
     Public threads As Integer = 0

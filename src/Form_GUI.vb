@@ -1,7 +1,3 @@
-Imports System.Threading
-Imports System.Security.Cryptography
-Imports Microsoft.Win32
-
 Partial Public Class Form_GUI
     Inherits System.Windows.Forms.Form
 
