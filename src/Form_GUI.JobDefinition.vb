@@ -83,7 +83,6 @@ Partial Public Class Form_GUI
             End Try
 
             If InStr(Filename_pre, ".pre") > 0 Then
-                ' Dir with a wildcard returns the first match, or "" when there is none.
                 If Dir(Path_pre & "\" & Filename_prestate_in) <> "" Then
                     If MsgBoxResult.Yes = MsgBox("There are existing results for the chosen model '" & Filename_pre & "'." & vbCr & "The results will be overwritten. Do you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "LORRITOR Queuing-System") Then
 
@@ -363,7 +362,6 @@ Partial Public Class Form_GUI
 
                         '------------------------------------------------------------ alle (4) werte auslesen von den stages und stagename vereinbaren
                         input_line = Trim(input_file.readline())
-                        ' InStr returns a position. Any nonzero position counts as True.
                         If InStr(input_line, "SOLVER_PRECISION|DOUBLE") Then this_stage.precision = "DP"
                         If InStr(input_line, "SOLVER_PRECISION|SINGLE") Then this_stage.precision = "SP"
 

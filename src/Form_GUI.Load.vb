@@ -189,7 +189,6 @@ Partial Public Class Form_GUI
                     timeout = Trim(Mid(input, InStr(input, "|") + 1, Len(input) - InStr(input, "|")))
                 End If
 
-                ' A non-zero InStr result counts as True here.
                 If InStr(input, "DEFAULT_OPT_ARGUMENT") Then
                     default_opt_arg = Trim(Mid(input, InStr(input, "|") + 1, Len(input) - InStr(input, "|")))
                 End If

@@ -4,10 +4,6 @@ Partial Public Class Form_GUI
     'Declare all PUBLIC Variables
     'Remember: Variables declared with Dim have Private Scope (Only in Form module accessible)
     Public default_nt As Integer
-    ''' <summary>
-    ''' Declared without bounds, so the array is Nothing until ReDim; indexing it or reading Length
-    ''' before that throws NullReferenceException.
-    ''' </summary>
     Public jobs() As String
     Public folder_quiv_win As String
     Public folder_quiv_linux As String
@@ -15,9 +11,6 @@ Partial Public Class Form_GUI
     Public number_of_cores As Integer
     Public number_of_lics As Integer
     Public programmverz As String
-    ''' <summary>
-    ''' A Boolean field starts as False until assigned.
-    ''' </summary>
     Public qstatus As Boolean
     Public queue_sleep As Integer
     Public smtp As String
@@ -41,9 +34,6 @@ Partial Public Class Form_GUI
     Friend WithEvents Label_opt_arg As System.Windows.Forms.Label
     Friend WithEvents Label_used_CPUs As System.Windows.Forms.Label
     Public default_opt_arg As String
-    ''' <summary>
-    ''' A class-typed field stays Nothing until an instance is assigned.
-    ''' </summary>
     Public job_in_definition As Job
 
     Private components As System.ComponentModel.IContainer

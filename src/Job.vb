@@ -226,8 +226,6 @@ Public Class Job
         file.WriteLine("        <filename>" + m_filename + "</filename>")
         file.WriteLine("        <filepath>" + m_filepath + "</filepath>")
         file.WriteLine("        <project_type>" + m_project_type + "</project_type>")
-        ' & is used for non-string values because it converts them to text. + with a number would
-        ' try numeric addition instead.
         file.WriteLine("        <max_iterations>" & m_max_iterations & "</max_iterations>")
         file.WriteLine("        <optional_arguments>" + m_optional_arguments + "</optional_arguments>")
         file.WriteLine("        <status>" + m_status + "</status>")
